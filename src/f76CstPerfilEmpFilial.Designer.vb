@@ -1,0 +1,281 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class f76CstPerfilEmpFilial
+    Inherits VBLibrary.VB6Form
+
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal Disposing As Boolean)
+        Try
+            If Disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(Disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(f76CstPerfilEmpFilial))
+        Me.Picture1 = New VBLibrary.VB6PictureBox
+        Me.Label13 = New VBLibrary.VB6Label
+        Me.Label12 = New VBLibrary.VB6Label
+        Me.frAcesso = New VBLibrary.VB6Frame
+        Me.picOK = New VBLibrary.VB6PictureBox
+        Me.Grid1 = New VBLibrary.VB6MSFlexGrid
+        Me.txEmpresa = New VBLibrary.VB6TextBox
+        Me.stBar = New VBLibrary.VB6StatusBar
+        Me.stBar_Control = New System.Windows.Forms.StatusStrip
+        Me.stBar_Panel1 = New System.Windows.Forms.ToolStripStatusLabel
+        Me.stBar_Panel2 = New System.Windows.Forms.ToolStripStatusLabel
+        Me.CRTBAR1 = New CRToolBar80.CRTBAR
+        Me.Label2 = New VBLibrary.VB6Label
+        CType(Me.Picture1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.Picture1.SuspendLayout()
+        Me.frAcesso.SuspendLayout()
+        CType(Me.picOK, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Grid1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.stBar, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.stBar_Control.SuspendLayout()
+        CType(Me.CRTBAR1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'Picture1
+        '
+        Me.Picture1.BackColor = System.Drawing.SystemColors.Window
+        Me.Picture1.BorderStyle = VBLibrary.VB6BorderStyleConstants.vbFixedSingle
+        Me.Picture1.Controls.Add(Me.Label13)
+        Me.Picture1.Controls.Add(Me.Label12)
+        Me.Picture1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.Picture1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Picture1.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Picture1.Location = New System.Drawing.Point(0, 22)
+        Me.Picture1.Name = "Picture1"
+        Me.Picture1.Size = New System.Drawing.Size(419, 49)
+        Me.Picture1.TabIndex = 4
+        '
+        'Label13
+        '
+        Me.Label13.AutoSize = True
+        Me.Label13.BackColor = System.Drawing.SystemColors.Control
+        Me.Label13.BackStyle = VBLibrary.VB6BackStyleConstants.vbTransparent
+        Me.Label13.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label13.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Label13.Location = New System.Drawing.Point(8, 4)
+        Me.Label13.Name = "Label13"
+        Me.Label13.Size = New System.Drawing.Size(101, 13)
+        Me.Label13.TabIndex = 5
+        Me.Label13.Text = "Acesso às Filiais"
+        '
+        'Label12
+        '
+        Me.Label12.AutoSize = True
+        Me.Label12.BackColor = System.Drawing.SystemColors.Control
+        Me.Label12.BackStyle = VBLibrary.VB6BackStyleConstants.vbTransparent
+        Me.Label12.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label12.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Label12.Location = New System.Drawing.Point(28, 24)
+        Me.Label12.Name = "Label12"
+        Me.Label12.Size = New System.Drawing.Size(369, 13)
+        Me.Label12.TabIndex = 6
+        Me.Label12.Text = " Libera acesso do perfil às filiais para processos do Recrutamento e Seleção."
+        '
+        'frAcesso
+        '
+        Me.frAcesso.BackColor = System.Drawing.SystemColors.Control
+        Me.frAcesso.Controls.Add(Me.picOK)
+        Me.frAcesso.Controls.Add(Me.Grid1)
+        Me.frAcesso.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.frAcesso.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.frAcesso.Location = New System.Drawing.Point(10, 140)
+        Me.frAcesso.Name = "frAcesso"
+        Me.frAcesso.Size = New System.Drawing.Size(399, 239)
+        Me.frAcesso.TabIndex = 2
+        Me.frAcesso.TabStop = False
+        Me.frAcesso.Text = "Assinale as Filiais para liberar o Acesso"
+        '
+        'picOK
+        '
+        Me.picOK.Appearance = VBLibrary.VB6AppearanceConstants.vbAppearFlat
+        Me.picOK.AutoSize = True
+        Me.picOK.BackColor = System.Drawing.SystemColors.Window
+        Me.picOK.BackgroundImage = CType(resources.GetObject("picOK.BackgroundImage"), System.Drawing.Image)
+        Me.picOK.BorderStyle = VBLibrary.VB6BorderStyleConstants.vbFixedSingle
+        Me.picOK.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.picOK.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.picOK.Location = New System.Drawing.Point(359, 212)
+        Me.picOK.Name = "picOK"
+        Me.picOK.Size = New System.Drawing.Size(22, 17)
+        Me.picOK.TabIndex = 8
+        Me.picOK.Visible = False
+        '
+        'Grid1
+        '
+        Me.Grid1.AllowBigSelection = False
+        Me.Grid1.AllowUserResizing = VBLibrary.MSFlexGridLib.AllowUserResizeSettings.flexResizeColumns
+        Me.Grid1.Appearance = VBLibrary.MSFlexGridLib.AppearanceSettings.flexFlat
+        Me.Grid1.BackColorBkg = System.Drawing.Color.Empty
+        Me.Grid1.BackColorFixed = System.Drawing.Color.Empty
+        Me.Grid1.BackColorSel = System.Drawing.Color.Empty
+        Me.Grid1.BorderStyle = VBLibrary.MSFlexGridLib.BorderStyleSettings.flexBorderNone
+        Me.Grid1.FixedCols = 0
+        Me.Grid1.FocusRect = VBLibrary.MSFlexGridLib.FocusRectSettings.flexFocusNone
+        Me.Grid1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Grid1.ForeColorFixed = System.Drawing.Color.Empty
+        Me.Grid1.ForeColorSel = System.Drawing.Color.Empty
+        Me.Grid1.FormatString = Nothing
+        Me.Grid1.GridColor = System.Drawing.Color.Empty
+        Me.Grid1.GridColorFixed = System.Drawing.Color.Empty
+        Me.Grid1.GridLines = VBLibrary.MSFlexGridLib.GridLineSettings.flexGridNone
+        Me.Grid1.GridLinesFixed = VBLibrary.MSFlexGridLib.GridLineSettings.flexGridNone
+        Me.Grid1.GridLineWidth = 0
+        Me.Grid1.HighLight = VBLibrary.MSFlexGridLib.HighLightSettings.flexHighlightNever
+        Me.Grid1.Location = New System.Drawing.Point(10, 16)
+        Me.Grid1.Name = "Grid1"
+        Me.Grid1.Redraw = False
+        Me.Grid1.ScrollBars = VBLibrary.MSFlexGridLib.ScrollBarsSettings.flexScrollBarVertical
+        Me.Grid1.SelectionMode = VBLibrary.MSFlexGridLib.SelectionModeSettings.flexSelectionByRow
+        Me.Grid1.Size = New System.Drawing.Size(381, 213)
+        Me.Grid1.TabIndex = 3
+        '
+        'txEmpresa
+        '
+        Me.txEmpresa.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txEmpresa.Location = New System.Drawing.Point(60, 116)
+        Me.txEmpresa.Name = "txEmpresa"
+        Me.txEmpresa.Size = New System.Drawing.Size(349, 20)
+        Me.txEmpresa.TabIndex = 0
+        '
+        'stBar
+        '
+        Me.stBar.Location = New System.Drawing.Point(0, 0)
+        Me.stBar.Name = "stBar"
+        Me.stBar.Size = New System.Drawing.Size(2, 2)
+        Me.stBar.StatusStrip = Me.stBar_Control
+        '
+        'stBar_Control
+        '
+        Me.stBar_Control.BackColor = System.Drawing.SystemColors.Control
+        Me.stBar_Control.Dock = System.Windows.Forms.DockStyle.Top
+        Me.stBar_Control.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.stBar_Control.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.stBar_Panel1, Me.stBar_Panel2})
+        Me.stBar_Control.Location = New System.Drawing.Point(0, 0)
+        Me.stBar_Control.Name = "stBar_Control"
+        Me.stBar_Control.ShowItemToolTips = True
+        Me.stBar_Control.Size = New System.Drawing.Size(419, 22)
+        Me.stBar_Control.TabIndex = 7
+        '
+        'stBar_Panel1
+        '
+        Me.stBar_Panel1.AutoSize = False
+        Me.stBar_Panel1.BorderSides = CType((((System.Windows.Forms.ToolStripStatusLabelBorderSides.Left Or System.Windows.Forms.ToolStripStatusLabelBorderSides.Top) _
+                    Or System.Windows.Forms.ToolStripStatusLabelBorderSides.Right) _
+                    Or System.Windows.Forms.ToolStripStatusLabelBorderSides.Bottom), System.Windows.Forms.ToolStripStatusLabelBorderSides)
+        Me.stBar_Panel1.BorderStyle = System.Windows.Forms.Border3DStyle.SunkenOuter
+        Me.stBar_Panel1.DoubleClickEnabled = True
+        Me.stBar_Panel1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.stBar_Panel1.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.stBar_Panel1.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.stBar_Panel1.Name = "stBar_Panel1"
+        Me.stBar_Panel1.Size = New System.Drawing.Size(98, 17)
+        Me.stBar_Panel1.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.stBar_Panel1.ToolTipText = "Código do Perfil"
+        '
+        'stBar_Panel2
+        '
+        Me.stBar_Panel2.AutoSize = False
+        Me.stBar_Panel2.BorderSides = CType((((System.Windows.Forms.ToolStripStatusLabelBorderSides.Left Or System.Windows.Forms.ToolStripStatusLabelBorderSides.Top) _
+                    Or System.Windows.Forms.ToolStripStatusLabelBorderSides.Right) _
+                    Or System.Windows.Forms.ToolStripStatusLabelBorderSides.Bottom), System.Windows.Forms.ToolStripStatusLabelBorderSides)
+        Me.stBar_Panel2.BorderStyle = System.Windows.Forms.Border3DStyle.SunkenOuter
+        Me.stBar_Panel2.DoubleClickEnabled = True
+        Me.stBar_Panel2.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.stBar_Panel2.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.stBar_Panel2.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.stBar_Panel2.Name = "stBar_Panel2"
+        Me.stBar_Panel2.Size = New System.Drawing.Size(98, 17)
+        Me.stBar_Panel2.Tag = "AutoSize" & Global.Microsoft.VisualBasic.ChrW(13) & "1" & Global.Microsoft.VisualBasic.ChrW(10)
+        Me.stBar_Panel2.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.stBar_Panel2.ToolTipText = "Nome do Perfil"
+        '
+        'CRTBAR1
+        '
+        Me.CRTBAR1.Align = VBLibrary.VBRUN.AlignConstants.vbAlignTop
+        Me.CRTBAR1.BackColor = System.Drawing.SystemColors.Control
+        Me.CRTBAR1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.CRTBAR1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.CRTBAR1.Location = New System.Drawing.Point(0, 71)
+        Me.CRTBAR1.Name = "CRTBAR1"
+        Me.CRTBAR1.Size = New System.Drawing.Size(419, 39)
+        Me.CRTBAR1.TabIndex = 9
+        '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.BackColor = System.Drawing.SystemColors.Control
+        Me.Label2.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label2.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Label2.Location = New System.Drawing.Point(9, 119)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(48, 13)
+        Me.Label2.TabIndex = 1
+        Me.Label2.Text = "Empresa"
+        '
+        'f76CstPerfilEmpFilial
+        '
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
+        Me.AutoSize = True
+        Me.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
+        Me.BorderStyle = VBLibrary.VBRUN.FormBorderStyleConstants.vbFixedSingle
+        Me.ClientSize = New System.Drawing.Size(419, 386)
+        Me.Controls.Add(Me.stBar)
+        Me.Controls.Add(Me.CRTBAR1)
+        Me.Controls.Add(Me.Picture1)
+        Me.Controls.Add(Me.frAcesso)
+        Me.Controls.Add(Me.txEmpresa)
+        Me.Controls.Add(Me.Label2)
+        Me.Controls.Add(Me.stBar_Control)
+        Me.HelpContextID = 90202101
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.Location = New System.Drawing.Point(189, 115)
+        Me.MaxButton = False
+        Me.MinButton = False
+        Me.MinimizeBox = False
+        Me.Name = "f76CstPerfilEmpFilial"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
+        Me.Text = "Perfil"
+        CType(Me.Picture1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.Picture1.ResumeLayout(False)
+        Me.Picture1.PerformLayout()
+        Me.frAcesso.ResumeLayout(False)
+        Me.frAcesso.PerformLayout()
+        CType(Me.picOK, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Grid1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.stBar, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.stBar_Control.ResumeLayout(False)
+        Me.stBar_Control.PerformLayout()
+        CType(Me.CRTBAR1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Public WithEvents Picture1 As VBLibrary.VB6PictureBox
+    Public WithEvents Label12 As VBLibrary.VB6Label
+    Public WithEvents Label13 As VBLibrary.VB6Label
+    Public WithEvents frAcesso As VBLibrary.VB6Frame
+    Public WithEvents picOK As VBLibrary.VB6PictureBox
+    Public WithEvents Grid1 As VBLibrary.VB6MSFlexGrid
+    Public WithEvents txEmpresa As VBLibrary.VB6TextBox
+    Public WithEvents stBar As VBLibrary.VB6StatusBar
+    Public WithEvents CRTBAR1 As CRToolBar80.CRTBAR
+    Public WithEvents Label2 As VBLibrary.VB6Label
+    Public WithEvents stBar_Control As System.Windows.Forms.StatusStrip
+    Public WithEvents stBar_Panel1 As System.Windows.Forms.ToolStripStatusLabel
+    Public WithEvents stBar_Panel2 As System.Windows.Forms.ToolStripStatusLabel
+End Class

@@ -1,0 +1,250 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class f76PerfilModulo
+#Region "Windows Form Designer generated code "
+	'Form overrides dispose to clean up the component list.
+	<System.Diagnostics.DebuggerNonUserCode()> _
+	Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+		Try
+			If disposing AndAlso components IsNot Nothing Then
+				components.Dispose()
+			End If
+		Finally
+			MyBase.Dispose(disposing)
+		End Try
+	End Sub
+	'Required by the Windows Form Designer
+	Private components As System.ComponentModel.IContainer
+	'NOTE: The following procedure is required by the Windows Form Designer
+	'It can be modified using the Windows Form Designer.
+	'Do not modify it using the code editor.
+	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(f76PerfilModulo))
+        Me.stBar = New VBLibrary.VB6StatusBar
+        Me.stBar_Control = New System.Windows.Forms.StatusStrip
+        Me.stBar_Panel1 = New System.Windows.Forms.ToolStripStatusLabel
+        Me.stBar_Panel2 = New System.Windows.Forms.ToolStripStatusLabel
+        Me.Picture1 = New VBLibrary.VB6PictureBox
+        Me.Label13 = New VBLibrary.VB6Label
+        Me.Label12 = New VBLibrary.VB6Label
+        Me.Grid1 = New VBLibrary.VB6MSFlexGrid
+        Me.picOK = New VBLibrary.VB6PictureBox
+        Me.CRTBAR1 = New CRToolBar80.CRTBAR
+        Me.Label2 = New VBLibrary.VB6Label
+        CType(Me.stBar, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.stBar_Control.SuspendLayout()
+        CType(Me.Picture1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.Picture1.SuspendLayout()
+        CType(Me.Grid1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.picOK, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.CRTBAR1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'stBar
+        '
+        Me.stBar.Location = New System.Drawing.Point(0, 49)
+        Me.stBar.Name = "stBar"
+        Me.stBar.Size = New System.Drawing.Size(2, 2)
+        Me.stBar.StatusStrip = Me.stBar_Control
+        '
+        'stBar_Control
+        '
+        Me.stBar_Control.BackColor = System.Drawing.SystemColors.Control
+        Me.stBar_Control.Dock = System.Windows.Forms.DockStyle.Top
+        Me.stBar_Control.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.stBar_Control.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.stBar_Panel1, Me.stBar_Panel2})
+        Me.stBar_Control.Location = New System.Drawing.Point(0, 49)
+        Me.stBar_Control.Name = "stBar_Control"
+        Me.stBar_Control.ShowItemToolTips = True
+        Me.stBar_Control.Size = New System.Drawing.Size(344, 22)
+        Me.stBar_Control.TabIndex = 7
+        '
+        'stBar_Panel1
+        '
+        Me.stBar_Panel1.AutoSize = False
+        Me.stBar_Panel1.BorderSides = CType((((System.Windows.Forms.ToolStripStatusLabelBorderSides.Left Or System.Windows.Forms.ToolStripStatusLabelBorderSides.Top) _
+                    Or System.Windows.Forms.ToolStripStatusLabelBorderSides.Right) _
+                    Or System.Windows.Forms.ToolStripStatusLabelBorderSides.Bottom), System.Windows.Forms.ToolStripStatusLabelBorderSides)
+        Me.stBar_Panel1.BorderStyle = System.Windows.Forms.Border3DStyle.SunkenOuter
+        Me.stBar_Panel1.DoubleClickEnabled = True
+        Me.stBar_Panel1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.stBar_Panel1.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.stBar_Panel1.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.stBar_Panel1.Name = "stBar_Panel1"
+        Me.stBar_Panel1.Size = New System.Drawing.Size(98, 17)
+        Me.stBar_Panel1.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.stBar_Panel1.ToolTipText = "Código do Perfil"
+        '
+        'stBar_Panel2
+        '
+        Me.stBar_Panel2.AutoSize = False
+        Me.stBar_Panel2.BorderSides = CType((((System.Windows.Forms.ToolStripStatusLabelBorderSides.Left Or System.Windows.Forms.ToolStripStatusLabelBorderSides.Top) _
+                    Or System.Windows.Forms.ToolStripStatusLabelBorderSides.Right) _
+                    Or System.Windows.Forms.ToolStripStatusLabelBorderSides.Bottom), System.Windows.Forms.ToolStripStatusLabelBorderSides)
+        Me.stBar_Panel2.BorderStyle = System.Windows.Forms.Border3DStyle.SunkenOuter
+        Me.stBar_Panel2.DoubleClickEnabled = True
+        Me.stBar_Panel2.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.stBar_Panel2.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.stBar_Panel2.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.stBar_Panel2.Name = "stBar_Panel2"
+        Me.stBar_Panel2.Size = New System.Drawing.Size(98, 17)
+        Me.stBar_Panel2.Tag = "AutoSize" & Global.Microsoft.VisualBasic.ChrW(13) & "1" & Global.Microsoft.VisualBasic.ChrW(10)
+        Me.stBar_Panel2.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.stBar_Panel2.ToolTipText = "Nome do Perfil"
+        '
+        'Picture1
+        '
+        Me.Picture1.BackColor = System.Drawing.SystemColors.Window
+        Me.Picture1.BorderStyle = VBLibrary.VB6BorderStyleConstants.FixedSingle
+        Me.Picture1.Controls.Add(Me.Label13)
+        Me.Picture1.Controls.Add(Me.Label12)
+        Me.Picture1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.Picture1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Picture1.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Picture1.Location = New System.Drawing.Point(0, 0)
+        Me.Picture1.Name = "Picture1"
+        Me.Picture1.Size = New System.Drawing.Size(344, 49)
+        Me.Picture1.TabIndex = 2
+        '
+        'Label13
+        '
+        Me.Label13.AutoSize = True
+        Me.Label13.BackColor = System.Drawing.SystemColors.Control
+        Me.Label13.BackStyle = VBLibrary.VB6BackStyleConstants.Transparent
+        Me.Label13.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label13.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Label13.Location = New System.Drawing.Point(8, 4)
+        Me.Label13.Name = "Label13"
+        Me.Label13.Size = New System.Drawing.Size(123, 13)
+        Me.Label13.TabIndex = 3
+        Me.Label13.Text = "Acesso aos Módulos"
+        '
+        'Label12
+        '
+        Me.Label12.AutoSize = True
+        Me.Label12.BackColor = System.Drawing.SystemColors.Control
+        Me.Label12.BackStyle = VBLibrary.VB6BackStyleConstants.Transparent
+        Me.Label12.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label12.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Label12.Location = New System.Drawing.Point(32, 24)
+        Me.Label12.Name = "Label12"
+        Me.Label12.Size = New System.Drawing.Size(279, 13)
+        Me.Label12.TabIndex = 4
+        Me.Label12.Text = " Libera ou nega acesso do Perfil aos módulos do Sistema."
+        '
+        'Grid1
+        '
+        Me.Grid1.AllowBigSelection = False
+        Me.Grid1.AllowUserResizing = VBLibrary.MSFlexGridLib.AllowUserResizeSettings.flexResizeColumns
+        Me.Grid1.Appearance = VBLibrary.MSFlexGridLib.AppearanceSettings.flexFlat
+        Me.Grid1.BackColorBkg = System.Drawing.Color.Empty
+        Me.Grid1.BackColorFixed = System.Drawing.Color.Empty
+        Me.Grid1.BackColorSel = System.Drawing.Color.Empty
+        Me.Grid1.BorderStyle = VBLibrary.MSFlexGridLib.BorderStyleSettings.flexBorderNone
+        Me.Grid1.FixedCols = 0
+        Me.Grid1.FocusRect = VBLibrary.MSFlexGridLib.FocusRectSettings.flexFocusNone
+        Me.Grid1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Grid1.ForeColorFixed = System.Drawing.Color.Empty
+        Me.Grid1.ForeColorSel = System.Drawing.Color.Empty
+        Me.Grid1.FormatString = Nothing
+        Me.Grid1.GridColor = System.Drawing.Color.Empty
+        Me.Grid1.GridColorFixed = System.Drawing.Color.Empty
+        Me.Grid1.GridLines = VBLibrary.MSFlexGridLib.GridLineSettings.flexGridNone
+        Me.Grid1.GridLinesFixed = VBLibrary.MSFlexGridLib.GridLineSettings.flexGridNone
+        Me.Grid1.GridLineWidth = CType(0, Short)
+        Me.Grid1.HighLight = VBLibrary.MSFlexGridLib.HighLightSettings.flexHighlightNever
+        Me.Grid1.Location = New System.Drawing.Point(8, 116)
+        Me.Grid1.Name = "Grid1"
+        Me.Grid1.Redraw = False
+        Me.Grid1.ScrollBars = VBLibrary.MSFlexGridLib.ScrollBarsSettings.flexScrollBarVertical
+        Me.Grid1.SelectionMode = VBLibrary.MSFlexGridLib.SelectionModeSettings.flexSelectionByRow
+        Me.Grid1.Size = New System.Drawing.Size(329, 245)
+        Me.Grid1.TabIndex = 1
+        '
+        'picOK
+        '
+        Me.picOK.Appearance = VBLibrary.VB6AppearanceConstants.Flat
+        Me.picOK.AutoSize = True
+        Me.picOK.BackColor = System.Drawing.SystemColors.Window
+        Me.picOK.BackgroundImage = CType(resources.GetObject("picOK.BackgroundImage"), System.Drawing.Image)
+        Me.picOK.BorderStyle = VBLibrary.VB6BorderStyleConstants.FixedSingle
+        Me.picOK.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.picOK.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.picOK.Location = New System.Drawing.Point(308, 372)
+        Me.picOK.Name = "picOK"
+        Me.picOK.Size = New System.Drawing.Size(22, 17)
+        Me.picOK.TabIndex = 0
+        Me.picOK.Visible = False
+        '
+        'CRTBAR1
+        '
+        Me.CRTBAR1.Align = VBLibrary.VBRUN.AlignConstants.vbAlignTop
+        Me.CRTBAR1.BackColor = System.Drawing.SystemColors.Control
+        Me.CRTBAR1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.CRTBAR1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.CRTBAR1.Location = New System.Drawing.Point(0, 71)
+        Me.CRTBAR1.Name = "CRTBAR1"
+        Me.CRTBAR1.Size = New System.Drawing.Size(344, 39)
+        Me.CRTBAR1.TabIndex = 5
+        '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.BackColor = System.Drawing.SystemColors.Control
+        Me.Label2.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label2.ForeColor = System.Drawing.Color.Blue
+        Me.Label2.Location = New System.Drawing.Point(12, 372)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(282, 13)
+        Me.Label2.TabIndex = 6
+        Me.Label2.Text = "Apenas os Módulos Opcionais INSTALADOS são listados."
+        '
+        'f76PerfilModulo
+        '
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
+        Me.AutoSize = True
+        Me.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
+        Me.BorderStyle = VBLibrary.VBRUN.FormBorderStyleConstants.vbFixedSingle
+        Me.ClientSize = New System.Drawing.Size(344, 394)
+        Me.Controls.Add(Me.stBar)
+        Me.Controls.Add(Me.CRTBAR1)
+        Me.Controls.Add(Me.Grid1)
+        Me.Controls.Add(Me.picOK)
+        Me.Controls.Add(Me.Label2)
+        Me.Controls.Add(Me.stBar_Control)
+        Me.Controls.Add(Me.Picture1)
+        Me.HelpContextID = 90202200
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.Location = New System.Drawing.Point(181, 81)
+        Me.MaxButton = False
+        Me.MinButton = False
+        Me.MinimizeBox = False
+        Me.Name = "f76PerfilModulo"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
+        Me.Text = "Perfil"
+        CType(Me.stBar, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.stBar_Control.ResumeLayout(False)
+        Me.stBar_Control.PerformLayout()
+        CType(Me.Picture1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.Picture1.ResumeLayout(False)
+        Me.Picture1.PerformLayout()
+        CType(Me.Grid1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.picOK, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.CRTBAR1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Public WithEvents stBar As VBLibrary.VB6StatusBar
+    Public WithEvents Picture1 As VBLibrary.VB6PictureBox
+    Public WithEvents Label12 As VBLibrary.VB6Label
+    Public WithEvents Label13 As VBLibrary.VB6Label
+    Public WithEvents Grid1 As VBLibrary.VB6MSFlexGrid
+    Public WithEvents picOK As VBLibrary.VB6PictureBox
+    Public WithEvents CRTBAR1 As CRToolBar80.CRTBAR
+    Public WithEvents Label2 As VBLibrary.VB6Label
+    Public WithEvents stBar_Control As System.Windows.Forms.StatusStrip
+    Public WithEvents stBar_Panel1 As System.Windows.Forms.ToolStripStatusLabel
+    Public WithEvents stBar_Panel2 As System.Windows.Forms.ToolStripStatusLabel
+#End Region
+End Class
