@@ -1,0 +1,2 @@
+Public Module LibPlaceholder
+End Module

@@ -1,0 +1,2 @@
+Public Module ADOPlaceholder
+End Module

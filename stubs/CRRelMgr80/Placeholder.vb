@@ -1,0 +1,2 @@
+Public Module RelPlaceholder
+End Module

@@ -1,0 +1,2 @@
+Public Module VB6Placeholder
+End Module

@@ -1,0 +1,5 @@
+Public Class PlaceholderTests
+    <Xunit.Fact>
+    Public Sub Builds()
+    End Sub
+End Class
