@@ -1,0 +1,7 @@
+Namespace CRSegMgr80
+
+    ''' <summary>The security manager behind the global oSegMgr.</summary>
+    Public Class CRGerenciadorSeguranca
+    End Class
+
+End Namespace

@@ -1,2 +1,0 @@
-Public Module LibPlaceholder
-End Module

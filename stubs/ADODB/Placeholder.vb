@@ -1,2 +1,0 @@
-Public Module ADOPlaceholder
-End Module

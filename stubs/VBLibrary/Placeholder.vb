@@ -1,2 +1,0 @@
-Public Module VB6Placeholder
-End Module
