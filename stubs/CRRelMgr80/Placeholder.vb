@@ -1,2 +1,0 @@
-Public Module RelPlaceholder
-End Module
