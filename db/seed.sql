@@ -1,0 +1,24 @@
+-- Rows a first start needs and no user enters through the program.
+
+-- Module 9 (this program): its resource tree, read at every login by G_fVerificaAcesso
+-- (src/G_GEN.VB) through the 16 ItemIDs; PrivilegiosPadrao are the "AIEX" privileges that apply.
+INSERT INTO SIS_RECURSO_SISTEMA
+  (NroModulo, ItemKey, RootKey, ItemID, Descricao, Indentacao, PrivilegiosPadrao, Opcional, TratamSeguranca)
+VALUES
+  (9, 'R0900', 'ROOT',  NULL,         'Gerenciador do Sistema',         0, '1000', 0, 0),
+  (9, 'R0901', 'R0900', 'CADASTRO',   'Cadastros',                      1, '1000', 0, 1),
+  (9, 'R0902', 'R0901', 'PERFILSIST', 'Perfis de Usuários do Sistema',  2, '1110', 0, 1),
+  (9, 'R0903', 'R0901', 'PERFILCTRL', 'Perfis de Usuários de Controle', 2, '1110', 0, 1),
+  (9, 'R0904', 'R0901', 'USUARIOSIS', 'Usuários do Sistema',            2, '1110', 0, 1),
+  (9, 'R0905', 'R0901', 'USUARIOCTR', 'Usuários de Controle',           2, '1110', 0, 1),
+  (9, 'R0906', 'R0901', 'RECURSOS',   'Recursos',                       2, '1000', 0, 1),
+  (9, 'R0907', 'R0900', 'CONFIG',     'Configurações',                  1, '1000', 0, 1),
+  (9, 'R0908', 'R0907', 'CONFIGSIST', 'Configuração do Sistema',        2, '1111', 0, 1),
+  (9, 'R0909', 'R0907', 'LICENSAUSO', 'Licença de Uso',                 2, '1100', 0, 1),
+  (9, 'R0910', 'R0907', 'INICSIST',   'Inicialização do Sistema',       2, '1100', 0, 1),
+  (9, 'R0911', 'R0900', 'SEGURANCA',  'Segurança',                      1, '1000', 0, 1),
+  (9, 'R0912', 'R0911', 'AUDITORIA',  'Auditoria',                      2, '1000', 0, 1),
+  (9, 'R0913', 'R0911', 'SENHAADM',   'Senha do Administrador',         2, '1100', 0, 1),
+  (9, 'R0914', 'R0900', 'CUSTOM',     'Customização',                   1, '1000', 0, 1),
+  (9, 'R0915', 'R0914', 'REGISTRO',   'Registro de Customização',       2, '1110', 0, 1),
+  (9, 'R0916', 'R0900', 'OPCOES',     'Opções',                         1, '1100', 0, 1);

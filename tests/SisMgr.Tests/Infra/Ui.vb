@@ -1,0 +1,94 @@
+Imports System.Runtime.ExceptionServices
+Imports System.Threading
+Imports System.Windows.Forms
+
+' The program keeps global state (HSIS, default form instances, the connection): tests run one
+' at a time.
+<Assembly: Xunit.CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs every WinForms action of the tests on one STA thread with a message loop. Message boxes
+''' are answered through VBLibrary.VB6Methods.MsgBoxAnswer; other modal windows through Responde.
+''' </summary>
+Public Module Ui
+
+    ''' <summary>An action still waiting after this long closes the modal windows and fails.</summary>
+    Private ReadOnly Tempo As TimeSpan = TimeSpan.FromSeconds(60)
+
+    Private mUi As Control
+    Private mErroResposta As Exception
+
+    Private Function Fila() As Control
+        SyncLock GetType(Ui)
+            If mUi Is Nothing Then
+                Dim pronto As New ManualResetEventSlim()
+                Dim t As New Thread(Sub()
+                                        Dim c As New Control()
+                                        c.CreateControl()
+                                        mUi = c
+                                        pronto.Set()
+                                        Application.Run()
+                                    End Sub) With {.IsBackground = True}
+                t.SetApartmentState(ApartmentState.STA)
+                t.Start()
+                pronto.Wait()
+            End If
+            Return mUi
+        End SyncLock
+    End Function
+
+    ''' <summary>Runs the action on the UI thread and waits for it; its exception is the test's.</summary>
+    Public Sub Run(acao As Action)
+        If Not Fila().InvokeRequired Then acao() : Return
+        Dim erro As Exception = Nothing
+        Dim fim As IAsyncResult = mUi.BeginInvoke(New Action(Sub()
+                                                                  Try
+                                                                      acao()
+                                                                  Catch ex As Exception
+                                                                      erro = ex
+                                                                  End Try
+                                                              End Sub))
+        If Not fim.AsyncWaitHandle.WaitOne(Tempo) Then
+            mUi.BeginInvoke(New Action(Sub()
+                                           For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).Reverse().ToList()
+                                               f.Close()
+                                           Next
+                                       End Sub))
+            fim.AsyncWaitHandle.WaitOne(Tempo)
+            Throw New TimeoutException("A UI action did not end (an unanswered modal window?).")
+        End If
+        If erro Is Nothing Then erro = Interlocked.Exchange(mErroResposta, Nothing)
+        If erro IsNot Nothing Then ExceptionDispatchInfo.Capture(erro).Throw()
+    End Sub
+
+    Public Function Run(Of T)(funcao As Func(Of T)) As T
+        Dim r As T
+        Run(Sub() r = funcao())
+        Return r
+    End Function
+
+    ''' <summary>
+    ''' Answers the next window of type TForm: once one shows, runs acao on it on the UI thread; acao
+    ''' closes it (the window is closed anyway if acao leaves it open or fails). Call it before the
+    ''' action that opens the window.
+    ''' </summary>
+    Public Sub Responde(Of TForm As Form)(acao As Action(Of TForm))
+        Run(Sub()
+                Dim tm As New System.Windows.Forms.Timer With {.Interval = 50}
+                AddHandler tm.Tick, Sub()
+                                        Dim f As TForm = Application.OpenForms.OfType(Of TForm)().FirstOrDefault(Function(x) x.Visible)
+                                        If f Is Nothing Then Return
+                                        tm.Dispose()
+                                        Try
+                                            acao(f)
+                                        Catch ex As Exception
+                                            mErroResposta = ex
+                                        Finally
+                                            If Not f.IsDisposed AndAlso f.Visible Then f.Close()
+                                        End Try
+                                    End Sub
+                tm.Start()
+            End Sub)
+    End Sub
+
+End Module

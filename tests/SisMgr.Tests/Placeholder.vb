@@ -1,5 +1,0 @@
-Public Class PlaceholderTests
-    <Xunit.Fact>
-    Public Sub Builds()
-    End Sub
-End Class
