@@ -1,0 +1,20 @@
+''' <summary>Report helpers.</summary>
+Public Module CR77LibRelats
+
+    ''' <summary>
+    ''' Sizes the report preview window to the main window's screen area and gives it the title.
+    ''' The report manager is reached late-bound (WindowTitle, WindowLeft/Top/Width/Height).
+    ''' </summary>
+    Public Sub CR_s77SetRPreviewDim(pRelatorio As Object, pTitulo As String)
+        Try
+            Dim area As Rectangle = Screen.AllScreens(Math.Min(CInt(CR77LibView.FMDINroTela), Screen.AllScreens.Length - 1)).WorkingArea
+            pRelatorio.WindowTitle = pTitulo
+            pRelatorio.WindowLeft = area.Left
+            pRelatorio.WindowTop = area.Top
+            pRelatorio.WindowWidth = area.Width
+            pRelatorio.WindowHeight = area.Height
+        Catch
+        End Try
+    End Sub
+
+End Module

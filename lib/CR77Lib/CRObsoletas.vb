@@ -1,0 +1,18 @@
+''' <summary>Older helpers the program still calls.</summary>
+Public Module CRObsoletas
+
+    ''' <summary>Fills a combo with the companies as "&lt;code&gt; - &lt;razão social&gt;" (EMPRESA).</summary>
+    Public Sub CR_sCarregaEmpresas(pCombo As Object, pCodEmpresa As String, pModo As Short, pUsuario As String)
+        Try
+            pCombo.Clear()
+            Dim rs As ADODB.Recordset = CR_fSQL("SELECT empCodEmpresa, empRazaoSocial FROM EMPRESA ORDER BY empCodEmpresa")
+            Do While Not rs.EOF
+                pCombo.AddItem(CR_fCampo(rs, "empCodEmpresa") & " - " & CR_fCampo(rs, "empRazaoSocial"))
+                rs.MoveNext()
+            Loop
+        Catch ex As Exception
+            oErr.CR_ExibeErros(Err.Number, ex.Message, MsgBoxStyle.Critical, "Carga das Empresas", 0)
+        End Try
+    End Sub
+
+End Module
