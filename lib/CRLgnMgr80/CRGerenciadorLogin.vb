@@ -86,7 +86,7 @@ Namespace CRLgnMgr80
                     Dim usadas As New List(Of String) From {fSenhaAtual(pUsuario)}
                     Dim rs As ADODB.Recordset = CR_fSQL("SELECT Senha FROM SIS_USUARIO_SENHA WHERE CodUsuario = ? ORDER BY DataHora DESC", pUsuario)
                     Do While Not rs.EOF AndAlso usadas.Count < n
-                        usadas.Add(CR_fCampo(rs, "Senha"))
+                        If Not usadas.Contains(CR_fCampo(rs, "Senha")) Then usadas.Add(CR_fCampo(rs, "Senha"))
                         rs.MoveNext()
                     Loop
                     If usadas.Contains(CR_EncriptaSenha(pSenha)) Then Return fAviso("A nova senha não pode repetir as últimas " & n & " senhas!", titulo)
