@@ -123,7 +123,11 @@ Public Module CR77Lib
 
     ''' <summary>Full path of the help file, in the system folder.</summary>
     Public Function CR_f76SetCaminhoAjuda(pArquivo As String) As String
-        mCaminhoAjuda = IO.Path.Combine(HSIS.DiretorioRoot, pArquivo)
+        Try
+            mCaminhoAjuda = IO.Path.Combine(HSIS.DiretorioRoot, pArquivo)
+        Catch
+            mCaminhoAjuda = pArquivo
+        End Try
         Return mCaminhoAjuda
     End Function
 
