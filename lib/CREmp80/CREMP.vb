@@ -1,4 +1,5 @@
 Imports System.ComponentModel
+Imports SegBD = CRSegMgr80.SegBD
 
 Namespace CREmp80
 
@@ -56,10 +57,10 @@ Namespace CREmp80
                 cbEmpresa.Items.Clear()
                 mCodigos.Clear()
                 mNomes.Clear()
-                Dim rs As ADODB.Recordset = CRSegMgr80.SegBD.Consulta(CR_DBConexao, "SELECT empCodEmpresa, empRazaoSocial FROM EMPRESA ORDER BY empCodEmpresa")
+                Dim rs As ADODB.Recordset = SegBD.Consulta(CR_DBConexao, "SELECT empCodEmpresa, empRazaoSocial FROM EMPRESA ORDER BY empCodEmpresa")
                 Do Until rs.EOF
-                    mCodigos.Add(CRSegMgr80.SegBD.Texto(rs.Fields(0).Value))
-                    mNomes.Add(CRSegMgr80.SegBD.Texto(rs.Fields(1).Value))
+                    mCodigos.Add(SegBD.Texto(rs.Fields(0).Value))
+                    mNomes.Add(SegBD.Texto(rs.Fields(1).Value))
                     cbEmpresa.Items.Add(mCodigos(mCodigos.Count - 1) & " - " & mNomes(mNomes.Count - 1))
                     rs.MoveNext()
                 Loop

@@ -1,4 +1,4 @@
-Imports CRSegMgr80.SegBD
+Imports SegBD = CRSegMgr80.SegBD
 
 Namespace CREmpMgr80
 
@@ -24,27 +24,27 @@ Namespace CREmpMgr80
         Public Property CR_Retorno As Short = crEnumRetorno.CRNORetornoEmptySet
 
         Private Sub Carrega(r As ADODB.Recordset)
-            CR_CodEmpresa = Texto(r.Fields("empCodEmpresa").Value)
-            CR_RazaoSocial = Texto(r.Fields("empRazaoSocial").Value)
+            CR_CodEmpresa = SegBD.Texto(r.Fields("empCodEmpresa").Value)
+            CR_RazaoSocial = SegBD.Texto(r.Fields("empRazaoSocial").Value)
         End Sub
 
         Public Sub CR_BuscaEmpresas()
             Const Sel As String = "SELECT empCodEmpresa, empRazaoSocial FROM EMPRESA"
             If CR_TotalSet Then
-                CR_Retorno = Abre(rs, AddressOf Carrega, CR_BDConexao, Sel & " ORDER BY empCodEmpresa")
+                CR_Retorno = SegBD.Abre(rs, AddressOf Carrega, CR_BDConexao, Sel & " ORDER BY empCodEmpresa")
             Else
-                CR_Retorno = Abre(rs, AddressOf Carrega, CR_BDConexao, Sel & " WHERE empCodEmpresa = ?", CR_CodEmpresa)
+                CR_Retorno = SegBD.Abre(rs, AddressOf Carrega, CR_BDConexao, Sel & " WHERE empCodEmpresa = ?", CR_CodEmpresa)
             End If
         End Sub
 
         Public Sub CR_LeProximo()
-            CR_Retorno = Avanca(rs, AddressOf Carrega)
+            CR_Retorno = SegBD.Avanca(rs, AddressOf Carrega)
         End Sub
 
         ''' <summary>Stores the activation key of the current company; the cursor stays where it is.</summary>
         Public Sub CR_AlteraChaveAtivacao(pChave As Integer)
             Try
-                Executa(CR_BDConexao, "UPDATE EMPRESA SET empChaveAtivacao = ? WHERE empCodEmpresa = ?", pChave, CR_CodEmpresa)
+                SegBD.Executa(CR_BDConexao, "UPDATE EMPRESA SET empChaveAtivacao = ? WHERE empCodEmpresa = ?", pChave, CR_CodEmpresa)
             Catch
                 CR_Retorno = crEnumRetorno.CRNORetornoErro
             End Try
@@ -57,12 +57,12 @@ Namespace CREmpMgr80
         Public Function CR_GeraDescritor(pCodEmpresa As String) As Boolean
             Try
                 Dim lotacao As String = pCodEmpresa
-                Dim p As ADODB.Recordset = Consulta(CR_BDConexao, "SELECT parInsConteudoParam FROM PARAMETRO_INSTALACAO WHERE parInsNroSequencial = ?", CShort(1))
-                If p.EOF OrElse Trim(Texto(p.Fields(0).Value)) <> "2" Then
-                    lotacao = Texto(Consulta(CR_BDConexao, "SELECT MIN(empCodEmpresa) FROM EMPRESA").Fields(0).Value)
+                Dim p As ADODB.Recordset = SegBD.Consulta(CR_BDConexao, "SELECT parInsConteudoParam FROM PARAMETRO_INSTALACAO WHERE parInsNroSequencial = ?", CShort(1))
+                If p.EOF OrElse Trim(SegBD.Texto(p.Fields(0).Value)) <> "2" Then
+                    lotacao = SegBD.Texto(SegBD.Consulta(CR_BDConexao, "SELECT MIN(empCodEmpresa) FROM EMPRESA").Fields(0).Value)
                 End If
-                Executa(CR_BDConexao, "DELETE FROM EMPRESA_DESCRITOR WHERE dcrCodEmpresa = ?", pCodEmpresa)
-                Executa(CR_BDConexao, "INSERT INTO EMPRESA_DESCRITOR (dcrCodEmpresa, dcrCodEmpLotac) VALUES (?, ?)", pCodEmpresa, lotacao)
+                SegBD.Executa(CR_BDConexao, "DELETE FROM EMPRESA_DESCRITOR WHERE dcrCodEmpresa = ?", pCodEmpresa)
+                SegBD.Executa(CR_BDConexao, "INSERT INTO EMPRESA_DESCRITOR (dcrCodEmpresa, dcrCodEmpLotac) VALUES (?, ?)", pCodEmpresa, lotacao)
                 Return True
             Catch
                 Return False

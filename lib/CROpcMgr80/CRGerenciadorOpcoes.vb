@@ -1,4 +1,4 @@
-Imports CRSegMgr80.SegBD
+Imports SegBD = CRSegMgr80.SegBD
 
 Namespace CROpcMgr80
 
@@ -27,10 +27,10 @@ Namespace CROpcMgr80
             mDescricoes.Clear()
             Try
                 If CR_Conexao Is Nothing OrElse CR_Conexao.State <> ADODB.ObjectStateEnum.adStateOpen Then Return False
-                Dim rs As ADODB.Recordset = Consulta(CR_Conexao, "SELECT NroOpcao, Valor, Descricao FROM SIS_MODULO_OPCAO WHERE NroModulo = ?", CR_NroModulo)
+                Dim rs As ADODB.Recordset = SegBD.Consulta(CR_Conexao, "SELECT NroOpcao, Valor, Descricao FROM SIS_MODULO_OPCAO WHERE NroModulo = ?", CR_NroModulo)
                 Do Until rs.EOF
-                    mValores(Num(rs.Fields(0).Value)) = Trim(Texto(rs.Fields(1).Value))
-                    mDescricoes(Num(rs.Fields(0).Value)) = Texto(rs.Fields(2).Value)
+                    mValores(SegBD.Num(rs.Fields(0).Value)) = Trim(SegBD.Texto(rs.Fields(1).Value))
+                    mDescricoes(SegBD.Num(rs.Fields(0).Value)) = SegBD.Texto(rs.Fields(2).Value)
                     rs.MoveNext()
                 Loop
                 Return True
@@ -65,8 +65,8 @@ Namespace CROpcMgr80
             Try
                 For i As Short = 1 To 10
                     Dim v As String = f.txOpcao(i - 1).Text
-                    If Executa(CR_Conexao, "UPDATE SIS_MODULO_OPCAO SET Valor = ? WHERE NroModulo = ? AND NroOpcao = ?", v, CR_NroModulo, i) = 0 Then
-                        Executa(CR_Conexao, "INSERT INTO SIS_MODULO_OPCAO (NroModulo, NroOpcao, Valor) VALUES (?, ?, ?)", CR_NroModulo, i, v)
+                    If SegBD.Executa(CR_Conexao, "UPDATE SIS_MODULO_OPCAO SET Valor = ? WHERE NroModulo = ? AND NroOpcao = ?", v, CR_NroModulo, i) = 0 Then
+                        SegBD.Executa(CR_Conexao, "INSERT INTO SIS_MODULO_OPCAO (NroModulo, NroOpcao, Valor) VALUES (?, ?, ?)", CR_NroModulo, i, v)
                     End If
                     mValores(i) = Trim(v)
                 Next
@@ -84,8 +84,8 @@ Namespace CROpcMgr80
         Inherits Form
         Friend ReadOnly lblOpcao(9) As Label
         Friend ReadOnly txOpcao(9) As TextBox
-        Friend ReadOnly cmdSalva As New Button With {.Name = "cmdSalva", .Text = "Salvar", .Location = New Point(190, 290)}
-        Friend ReadOnly cmdSai As New Button With {.Name = "cmdSai", .Text = "Sair", .Location = New Point(275, 290), .DialogResult = DialogResult.Cancel}
+        Friend ReadOnly cmdSalva As New Button With {.Name = "cmdSalva", .Text = "Salvar", .Location = New Point(260, 290)}
+        Friend ReadOnly cmdSai As New Button With {.Name = "cmdSai", .Text = "Sair", .Location = New Point(345, 290), .DialogResult = DialogResult.Cancel}
 
         Public Sub New()
             Name = "fOpcoes"
@@ -93,10 +93,10 @@ Namespace CROpcMgr80
             MaximizeBox = False
             MinimizeBox = False
             StartPosition = FormStartPosition.CenterScreen
-            ClientSize = New Size(370, 325)
+            ClientSize = New Size(435, 325)
             For i As Integer = 0 To 9
-                lblOpcao(i) = New Label With {.Name = "lblOpcao" & (i + 1), .Location = New Point(10, 13 + 27 * i), .Size = New Size(260, 20)}
-                txOpcao(i) = New TextBox With {.Name = "txOpcao" & (i + 1), .Location = New Point(275, 10 + 27 * i), .Size = New Size(80, 20)}
+                lblOpcao(i) = New Label With {.Name = "lblOpcao" & (i + 1), .Location = New Point(10, 13 + 27 * i), .Size = New Size(330, 20)}
+                txOpcao(i) = New TextBox With {.Name = "txOpcao" & (i + 1), .Location = New Point(345, 10 + 27 * i), .Size = New Size(80, 20)}
                 Controls.Add(lblOpcao(i))
                 Controls.Add(txOpcao(i))
             Next
