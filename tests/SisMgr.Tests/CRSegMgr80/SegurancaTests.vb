@@ -4,17 +4,25 @@ Imports Xunit
 
 ''' <summary>The maker's security objects against the test database (profiles, users and companies "TS…"/"T0…").</summary>
 Public Class SegurancaTests
+    Implements IDisposable
 
     Public Sub New()
-        Db.Conecta()
+        Dispose()
+        Db.Sql("INSERT INTO EMPRESA (empCodEmpresa, empRazaoSocial) VALUES ('T01', 'Teste Um'), ('T02', 'Teste Dois')")
+        Db.Sql("INSERT INTO FILIAL (filCodEmpresa, filNroFilial, filNomeFilial) VALUES ('T01', 1, 'Matriz')")
+    End Sub
+
+    ''' <summary>Removes every row the tests write.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
         For Each t As String In {"EMPRESA", "FILIAL", "LOTACAO", "MODULO", "RECURSO", "TIPOPESSOA", "CUSTOM", "RESTRICAO", "FOLHA"}
             Db.Sql("DELETE FROM SIS_PERFIL_" & t & " WHERE CodPerfil LIKE 'TS%'")
         Next
         Db.Sql("DELETE FROM SIS_USUARIO_PERFIL WHERE CodUsuario LIKE 'TS%'")
         Db.Sql("DELETE FROM SIS_PERFIL WHERE Codigo LIKE 'TS%'")
         Db.Sql("DELETE FROM SIS_USUARIO WHERE Codigo LIKE 'TS%'")
-        Db.Sql("INSERT INTO EMPRESA (empCodEmpresa, empRazaoSocial) VALUES ('T01', 'Teste Um'), ('T02', 'Teste Dois') ON CONFLICT DO NOTHING")
-        Db.Sql("INSERT INTO FILIAL (filCodEmpresa, filNroFilial, filNomeFilial) VALUES ('T01', 1, 'Matriz') ON CONFLICT DO NOTHING")
+        Db.Sql("DELETE FROM FILIAL WHERE filCodEmpresa IN ('T01', 'T02')")
+        Db.Sql("DELETE FROM EMPRESA WHERE empCodEmpresa IN ('T01', 'T02')")
+        Db.Sql("DELETE FROM SIS_MODULO_OPCAO WHERE NroModulo = 99")
     End Sub
 
     Private Shared Sub NovoPerfil(codigo As String, supervisor As Short, privilegios As String, ParamArray modulos() As Short)
@@ -143,7 +151,6 @@ Public Class SegurancaTests
 
     <Fact>
     Public Sub OpcaoGravadaNoDialogoVoltaNaLeitura()
-        Db.Sql("DELETE FROM SIS_MODULO_OPCAO WHERE NroModulo = 99")
         Dim o As New CROpcMgr80.CRGerenciadorOpcoes With {.CR_Conexao = Db.Conecta(), .CR_NroModulo = 99}
         Assert.True(o.CR_Inicializa())
         Ui.Responde(Of Form)(Sub(f)
