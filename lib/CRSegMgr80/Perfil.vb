@@ -20,6 +20,7 @@ Namespace CRSegMgr80
 
         Public Sub New()
             Limpa()
+            LimpaVinculo()
         End Sub
 
         Public Property Codigo As String = ""
@@ -138,7 +139,11 @@ Namespace CRSegMgr80
 
         Private Sub Limpa()
             mDenominacao = "" : mDescricao = "" : mPrivilegios = ""
-            mSupervisor = 0 : mTipoPerfil = 0 : mDesabilitado = 0 : mNroFilial = 0 : mNroModulo = 0
+            mSupervisor = 0 : mTipoPerfil = 0 : mDesabilitado = 0
+        End Sub
+
+        Private Sub LimpaVinculo()
+            mNroFilial = 0 : mNroModulo = 0
             mCodEmpresa = "" : mNomeEmpresa = "" : mNomeFilial = "" : mCodLotacao = "" : mNomeLotacao = ""
             mCodTipoPessoa = "" : mNomeTipoPessoa = "" : mPrivRecurso = "" : mPrivPadrao = ""
         End Sub
@@ -241,7 +246,7 @@ Namespace CRSegMgr80
 
         Private Sub AbreVinculo(sql As String, ParamArray valores() As Object)
             Codigo = ""
-            Limpa()
+            LimpaVinculo()
             mRetorno = Abre(rsVinc, AddressOf Carrega, Sessao, sql, valores)
         End Sub
 
