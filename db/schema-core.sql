@@ -66,14 +66,3 @@ CREATE TABLE SIS_LICENCA_MODULO (
     NroModulo    SMALLINT PRIMARY KEY,
     ChaveAcesso  INTEGER
 );
-
--- External customisations (CRCustom80).
-CREATE TABLE SIS_CUSTOMIZACAO (
-    NroModulo          SMALLINT NOT NULL,
-    Identificacao      VARCHAR(30) NOT NULL,
-    Titulo             VARCHAR(30),
-    Executavel         VARCHAR(128),
-    LinhaComando       VARCHAR(80),
-    PrivilegiosPadrao  VARCHAR(4),
-    PRIMARY KEY (NroModulo, Identificacao)
-);
