@@ -1,9 +1,6 @@
 Imports System.Collections.Generic
 Imports System.ComponentModel
 
-' The tests answer the modal windows of the pick list and the folder picker through their controls.
-<Assembly: System.Runtime.CompilerServices.InternalsVisibleTo("SisMgr.Tests")>
-
 Namespace CRPLst80
 
     ''' <summary>How the order fragments are given: crPLTabela bare column names, crPLSql whole "ORDER BY" clauses.</summary>

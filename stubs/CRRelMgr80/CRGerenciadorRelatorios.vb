@@ -23,6 +23,12 @@ Namespace CRRelMgr80
         Public Property PrintFormatType As Integer
         Public Property CodErro As Integer
         Public Property MsgErro As String = ""
+        ' The preview window, as CR77LibRelats.CR_s77SetRPreviewDim sets it.
+        Public Property WindowTitle As String = ""
+        Public Property WindowLeft As Integer
+        Public Property WindowTop As Integer
+        Public Property WindowWidth As Integer
+        Public Property WindowHeight As Integer
         ''' <summary>Where Action writes: the program's work folder (HSIS.DiretorioTemp); the system's temporary folder until set.</summary>
         Public Property DiretorioTrabalho As String = Path.GetTempPath()
 
@@ -61,14 +67,14 @@ Namespace CRRelMgr80
             If nome.Contains(".") Then nome = nome.Substring(0, nome.LastIndexOf("."c))
             Dim pasta As String = DiretorioTrabalho
             If Not pasta.EndsWith("\") AndAlso Not pasta.EndsWith("/") Then pasta &= Path.DirectorySeparatorChar
-            Return Escreve(pasta & nome & ".txt", "Action=" & n)
+            Return Escreve(pasta & nome & ".txt", "Action=" & n, "WindowTitle=" & WindowTitle)
         End Function
 
         Public Function Exporta(ByVal b As Boolean) As Boolean
             Return Escreve(PrintFileName, "Exporta=" & PrintFormatType)
         End Function
 
-        Private Function Escreve(arquivo As String, pedido As String) As Boolean
+        Private Function Escreve(arquivo As String, ParamArray pedido() As String) As Boolean
             CodErro = 0
             MsgErro = ""
             If ReportFileName = "" Then
@@ -77,7 +83,10 @@ Namespace CRRelMgr80
                 Return False
             End If
             Try
-                Dim linhas As New List(Of String) From {"ReportFileName=" & ReportFileName, pedido, "Destination=" & Destination, "SelectionFormula=" & SelectionFormula}
+                Dim linhas As New List(Of String) From {"ReportFileName=" & ReportFileName}
+                linhas.AddRange(pedido)
+                linhas.Add("Destination=" & Destination)
+                linhas.Add("SelectionFormula=" & SelectionFormula)
                 For Each f As String In mFormulas.Values
                     linhas.Add("Formula=" & f)
                 Next
