@@ -29,6 +29,7 @@ Namespace CRRelMgr80
         Public Property WindowTop As Integer
         Public Property WindowWidth As Integer
         Public Property WindowHeight As Integer
+
         ''' <summary>Where Action writes: the program's work folder (HSIS.DiretorioTemp); the system's temporary folder until set.</summary>
         Public Property DiretorioTrabalho As String = Path.GetTempPath()
 
