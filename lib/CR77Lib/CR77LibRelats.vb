@@ -5,10 +5,11 @@ Public Module CR77LibRelats
     ''' Sizes the report preview window to the main window's screen area and gives it the title.
     ''' The report manager is reached late-bound (WindowTitle, WindowLeft/Top/Width/Height).
     ''' </summary>
-    Public Sub CR_s77SetRPreviewDim(pRelatorio As Object, pTitulo As String)
+    Public Sub CR_s77SetRPreviewDim(pRelatorio As CRRelMgr80.CRGerenciadorRelatorios, pTitulo As String)
         Try
             Dim area As Rectangle = Screen.AllScreens(Math.Min(CInt(CR77LibView.FMDINroTela), Screen.AllScreens.Length - 1)).WorkingArea
             pRelatorio.WindowTitle = pTitulo
+            pRelatorio.DiretorioTrabalho = CR77LibLogin.HSIS.DiretorioTemp
             pRelatorio.WindowLeft = area.Left
             pRelatorio.WindowTop = area.Top
             pRelatorio.WindowWidth = area.Width
