@@ -203,7 +203,8 @@ linkerr:
                     oMenu.TipoExibicaoAtual = ""
                     oMenu.TipoExibicaoNova = ""
 
-                    menu.Add(oMenu)
+                    ReDim Preserve menu(UBound(menu) + 1)
+                    menu(UBound(menu)) = oMenu
                     rs.MoveNext()
                 Loop
 
