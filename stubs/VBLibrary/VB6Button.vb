@@ -3,12 +3,22 @@
 Namespace VBLibrary
 
     Public Class VB6Button
+        Private mEnabled As Boolean = True
+
         Public Sub New(key As String)
             Me.Key = key
         End Sub
 
         Public ReadOnly Property Key As String
-        Public Overridable Property Enabled As Boolean = True
+
+        Public Overridable Property Enabled As Boolean
+            Get
+                Return mEnabled
+            End Get
+            Set(value As Boolean)
+                mEnabled = value
+            End Set
+        End Property
     End Class
 
 End Namespace
