@@ -24,17 +24,17 @@ Namespace CRCfgMgr80
             Return "SOFTWARE\Mitadex\" & pVersao & "\" & pBloco
         End Function
 
-        ''' <summary>The block, or Nothing when it was never saved.</summary>
+        ''' <summary>The block; an empty one when it was never saved.</summary>
         Public Function CR_CarregaCfgConexao(pVersao As String) As CRCfgConexao
             Using k As RegistryKey = Registry.LocalMachine.OpenSubKey(fChave(pVersao, "Conexao"))
-                If k Is Nothing Then Return Nothing
+                If k Is Nothing Then Return New CRCfgConexao
                 Return New CRCfgConexao With {.CR_DefaultUserID = "" & k.GetValue("DefaultUserID"), .CR_DSNRelatorios = "" & k.GetValue("DSNRelatorios")}
             End Using
         End Function
 
         Public Function CR_CarregaCfgAplicativo(pVersao As String) As CRCfgAplicativo
             Using k As RegistryKey = Registry.LocalMachine.OpenSubKey(fChave(pVersao, "Aplicativo"))
-                If k Is Nothing Then Return Nothing
+                If k Is Nothing Then Return New CRCfgAplicativo
                 Return New CRCfgAplicativo With {.CR_DirSistema = "" & k.GetValue("DirSistema"), .CR_DirTemp = "" & k.GetValue("DirTemp"),
                     .CR_ConfEncerraModulo = "" & k.GetValue("ConfEncerraModulo", "0"), .CR_TipoPessoaDefault = "" & k.GetValue("TipoPessoaDefault"),
                     .CR_MostraTituloToolbar = CShort(Val("" & k.GetValue("MostraTituloToolbar", 0)))}
