@@ -165,6 +165,14 @@ CREATE TABLE LOTACAO (
   PRIMARY KEY (lotCodEmpresa, lotCodLotacao)
 );
 
+-- Approvers per company, branch and lotação (customisation CST0021, src/o77TipoAprovador.vb):
+-- up to three users of SIS_USUARIO, in the order they approve; an unused slot is NULL.
+CREATE TABLE TIPO_APROVADOR (
+  tapCodEmpresa VARCHAR(3), tapNroFilial SMALLINT, tapCodLotacao VARCHAR(20),
+  tapCodUsuario1 VARCHAR(64), tapCodUsuario2 VARCHAR(64), tapCodUsuario3 VARCHAR(64),
+  PRIMARY KEY (tapCodEmpresa, tapNroFilial, tapCodLotacao)
+);
+
 CREATE TABLE TIPO_PESSOA (
   tppCodTipoPessoa VARCHAR(10) PRIMARY KEY,
   tppDenominacao VARCHAR(70)

@@ -4,7 +4,7 @@ Imports System.Security.Cryptography
 ''' TripleDES over Base64 text, as in the Visual Basic guide's Simple3Des walkthrough: the key and
 ''' IV are the SHA1 of the Unicode key (and of "") cut to size. Reads the lines of Bin\SisMgr80.cnx.
 ''' </summary>
-Public NotInheritable Class Simple3Des
+Friend NotInheritable Class Simple3Des
 
     Private ReadOnly mDes As New TripleDESCryptoServiceProvider
 
