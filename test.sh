@@ -1,11 +1,12 @@
 #!/usr/bin/env bash
 # Starts a throwaway PostgreSQL 15 cluster (127.0.0.1, port $SISMGR_PGPORT, default 55432, data in
 # .pgdata/) with db/schema.sql and db/seed.sql loaded, builds the solution and runs
-# tests/SisMgr.Tests with xunit's console runner under Mono and Xvfb; the cluster is stopped at
-# the end. The last line is "N passed, N failed".
+# tests/SisMgr.Tests with xunit's console runner under Mono and Xvfb (Portuguese culture, Mono's
+# HKLM in a throwaway folder); the cluster is stopped at the end. The last line is
+# "N passed, N failed".
 set -u
 cd "$(dirname "$0")"
-export MONO_IOMAP=all
+export MONO_IOMAP=all LANG=pt_BR.UTF-8 MONO_REGISTRY_PATH=$(mktemp -d)
 export SISMGR_PGHOST=127.0.0.1 SISMGR_PGPORT=${SISMGR_PGPORT:-55432} SISMGR_PGDATABASE=sismgr SISMGR_PGUSER=postgres
 pg=/usr/lib/postgresql/15/bin data=$PWD/.pgdata pid="" log=""
 fail() { echo "$1" >&2; echo "0 passed, 1 failed"; exit 1; }
@@ -14,7 +15,7 @@ own() { [ "$(id -u)" != 0 ] || chown postgres "$1"; }
 stop() {
   [ -n "$pid" ] && kill -INT "$pid" 2>/dev/null && while kill -0 "$pid" 2>/dev/null; do sleep 0.2; done
   [ "$data" = "$PWD/.pgdata" ] || rm -rf "$data"
-  rm -f "$log"
+  rm -f "$log"; rm -rf "$MONO_REGISTRY_PATH"
 }
 trap stop EXIT
 rm -rf "$data" && mkdir -p "$data" && own "$data" || fail "cannot create $data"

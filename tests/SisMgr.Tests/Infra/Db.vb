@@ -4,7 +4,7 @@
 ''' </summary>
 Public Module Db
 
-    Private Function Env(nome As String, padrao As String) As String
+    Public Function Env(nome As String, padrao As String) As String
         Dim v As String = Environment.GetEnvironmentVariable(nome)
         Return If(String.IsNullOrEmpty(v), padrao, v)
     End Function

@@ -27,7 +27,16 @@ Public Module Ui
                                         c.CreateControl()
                                         mUi = c
                                         pronto.Set()
-                                        Application.Run()
+                                        ' Under Mono, the end of a nested loop (Sub Main's Load6 after a
+                                        ' dialog) also ends this one: it runs again until the tests end.
+                                        Dim fim As Boolean
+                                        AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() c.BeginInvoke(New Action(Sub()
+                                                                                                                              fim = True
+                                                                                                                              Application.ExitThread()
+                                                                                                                          End Sub))
+                                        Do
+                                            Application.Run()
+                                        Loop Until fim
                                     End Sub) With {.IsBackground = True}
                 t.SetApartmentState(ApartmentState.STA)
                 t.Start()
