@@ -260,3 +260,10 @@ CREATE TABLE SIS_LICENCA_MODULO (
     NroModulo    SMALLINT PRIMARY KEY,
     ChaveAcesso  INTEGER
 );
+
+-- The e-mail letter control (src/o77EmlControleAviso.vb): one row, the user who receives the
+-- e-mail letter (module option 9/18) and the address it goes to, kept by the users screen.
+CREATE TABLE SIS_EML_CONTROLE_AVISO (
+    CodUsuario  VARCHAR(64) PRIMARY KEY,
+    Email       VARCHAR(70)
+);

@@ -144,6 +144,137 @@ L1:
         End If
     End Sub
 
+    Private Sub CRTBAR1_Clicado(ByVal Button As VBLibrary.VB6Button)
+
+        Dim sFormula As String = ""
+        Dim iModulo As Short
+
+        On Error GoTo L1
+
+        Select Case Button.Key
+
+            Case "SAI"
+
+                VBLibrary.VB6Methods.Unload6(Me)
+                Exit Sub
+
+            Case "IMPRIME"
+
+                Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbHourglass
+                ' The criteria of the last search (user and period), the module and company on
+                ' screen, and the text and options that only the report takes.
+                If CREMP1.CR_CodEmpresa <> "" And chkImprimeEmpresas.Value <> VBLibrary.VBRUN.CheckBoxConstants.vbChecked Then
+                    sFormula = sFormula & " and {SIS_AUDITORIA.CodEmpresa} = '" & Replace(CREMP1.CR_CodEmpresa, "'", "''") & "'"
+                End If
+                If sUsr <> "" Then
+                    sFormula = sFormula & " and {SIS_AUDITORIA.CodUsuario} = '" & Replace(sUsr, "'", "''") & "'"
+                End If
+                iModulo = cbModulo.ItemData(cbModulo.ListIndex)
+                If iModulo <> 0 Then
+                    sFormula = sFormula & " and {SIS_AUDITORIA.NroModulo} = " & iModulo
+                End If
+                If dDataI <> "" Then
+                    sFormula = sFormula & " and {SIS_AUDITORIA.DataHora} >= DateTime(" & Format(CDate(dDataI), "yyyy,M,d") & ",0,0,0)"
+                    sFormula = sFormula & " and {SIS_AUDITORIA.DataHora} < DateTime(" & Format(DateAdd("d", 1, CDate(dDataF)), "yyyy,M,d") & ",0,0,0)"
+                End If
+                If Trim(txSelTexto.Text) <> "" Then
+                    sFormula = sFormula & " and {SIS_AUDITORIA.Operacao} like '*" & Replace(Trim(txSelTexto.Text), "'", "''") & "*'"
+                End If
+
+                Report1.Connect = CR77LibLogin.HSIS.BDCnxStrRelat
+                Report1.SelectionFormula = Mid(sFormula, 6)
+                Report1.SetFormula("NomEmpr= '" & Replace(CR77LibLogin.HSIS.NomeEmpresa, "'", "''") & "'", 1)
+                Report1.SetFormula("OperUsuario= '" & IIf(chkOperUsuario.Value = VBLibrary.VBRUN.CheckBoxConstants.vbChecked, "S", "N") & "'", 2)
+                Report1.ReportFileName = CR77Lib.CR_f76MontaNomeExterno("rgaudi", False, 0)
+                If Not Report1.Action(1) Then
+                    CR77Lib.oErr.CR_ExibeErros(Report1.CodErro, Report1.MsgErro, 16, "Impressão", 0)
+                End If
+                CR77Lib.oAudit.CR_aNroModulo = CR77LibLogin.HSIS.NroModulo
+                CR77Lib.oAudit.CR_Registra("Auditoria/Impressão")
+
+        End Select
+
+L0:
+        Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbDefault
+        Exit Sub
+L1:
+        CR77Lib.oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Operação", 0)
+        Resume L0
+    End Sub
+
+    ''' <summary>
+    ''' Fills grLog with the trail rows of the search criteria, oldest first: the company when one is
+    ''' chosen, the user, the module and the period (the day of dDataF included). The text is for
+    ''' the report only.
+    ''' </summary>
+    Private Sub sMostraLog()
+
+        Dim sSQL As String
+        Dim oCmd As ADODB.Command
+        Dim oRst As ADODB.Recordset
+        Dim iRow As Integer
+        Dim iModulo As Short
+
+        On Error GoTo L1
+
+        Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbHourglass
+        oCmd = New ADODB.Command
+        oCmd.ActiveConnection = CR77LibLogin.HSIS.BDConexao
+        sSQL = "SELECT CodUsuario, DataHora, NroModulo, NomeEstacao, Operacao FROM SIS_AUDITORIA WHERE 1 = 1"
+        If CREMP1.CR_CodEmpresa <> "" Then
+            sSQL = sSQL & " AND CodEmpresa = ?"
+            oCmd.Parameters.Append(oCmd.CreateParameter("CodEmpresa", ADODB.DataTypeEnum.adVarChar, ADODB.ParameterDirectionEnum.adParamInput, Len(CREMP1.CR_CodEmpresa) + 1, CREMP1.CR_CodEmpresa))
+        End If
+        If sUsr <> "" Then
+            sSQL = sSQL & " AND CodUsuario = ?"
+            oCmd.Parameters.Append(oCmd.CreateParameter("CodUsuario", ADODB.DataTypeEnum.adVarChar, ADODB.ParameterDirectionEnum.adParamInput, Len(sUsr) + 1, sUsr))
+        End If
+        iModulo = cbModulo.ItemData(cbModulo.ListIndex)
+        If iModulo <> 0 Then
+            sSQL = sSQL & " AND NroModulo = ?"
+            oCmd.Parameters.Append(oCmd.CreateParameter("NroModulo", ADODB.DataTypeEnum.adSmallInt, ADODB.ParameterDirectionEnum.adParamInput, 0, iModulo))
+        End If
+        If dDataI <> "" Then
+            sSQL = sSQL & " AND DataHora >= ? AND DataHora < ?"
+            oCmd.Parameters.Append(oCmd.CreateParameter("DataI", ADODB.DataTypeEnum.adDBTimeStamp, ADODB.ParameterDirectionEnum.adParamInput, 0, CDate(dDataI)))
+            oCmd.Parameters.Append(oCmd.CreateParameter("DataF", ADODB.DataTypeEnum.adDBTimeStamp, ADODB.ParameterDirectionEnum.adParamInput, 0, DateAdd("d", 1, CDate(dDataF))))
+        End If
+        oCmd.CommandText = sSQL & " ORDER BY DataHora"
+        oRst = oCmd.Execute()
+
+        With grLog
+            .Rows = 1
+            .Rows = .Height / 230
+            iRow = 1
+            Do While Not oRst.EOF
+                If iRow > .Rows - 1 Then .Rows = iRow + 1
+                .Row = iRow
+                .Col = 0
+                .Text = "" & oRst.Fields("CodUsuario").Value
+                .Col = 1
+                .Text = Format(oRst.Fields("DataHora").Value, "dd/MM/yyyy HH:mm:ss")
+                .Col = 2
+                iModulo = CR77Lib.IsDBNullToDouble(oRst.Fields("NroModulo").Value)
+                .Text = If(iModulo >= 1 And iModulo <= 32, CR77Lib.CR_vModulo(iModulo).Nome, CStr(iModulo))
+                .Col = 3
+                .Text = "" & oRst.Fields("NomeEstacao").Value
+                .Col = 4
+                .Text = "" & oRst.Fields("Operacao").Value
+                iRow = iRow + 1
+                oRst.MoveNext()
+            Loop
+        End With
+        ' sLimpaTela disables it on every change of criteria.
+        chkImprimeEmpresas.Enabled = True
+
+L0:
+        Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbDefault
+        Exit Sub
+L1:
+        CR77Lib.oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Busca", 0)
+        Resume L0
+    End Sub
+
     Private Sub Form_Load() Handles MyBase.Load
         CR77Lib.setaHelpContextID(Me)
         Me.Top = 10

@@ -313,6 +313,150 @@ Partial Friend Class f76Perfis
 		f76PerfilTipoPessoa.Show(1, Nothing)
 	End Sub
 	
+	Private Sub CRTBAR1_Clicado(ByVal Button As VBLibrary.VB6Button)
+		Dim iCount As Short
+		Dim sPriv As String
+
+		On Error GoTo TrataErro
+
+		Select Case Button.Key
+			Case "SAI"
+				' The close goes through Form_QueryUnload, which offers to save pending changes.
+				VB6Methods.Unload6(Me)
+				Exit Sub
+
+			Case "INCLUI"
+				If Not fTemPrivilegio(crEnumPrivilegios.crePrvInclusao) Then Exit Sub
+				Call sLimpaTela()
+				liModoEdicao = 2
+				frEdita.Caption = "Inclusão"
+				frEdita.Enabled = True
+				txCodPerfil.Enabled = True
+				If HSIS.CustomID = "CST0004" Then
+					CRTBAR1.CR_SetBarra("2221102")
+				Else
+					CRTBAR1.CR_SetBarra("22211")
+				End If
+				txCodPerfil.SetFocus()
+
+			Case "EDITA"
+				If Not fTemPrivilegio(crEnumPrivilegios.crePrvInclusao) Then Exit Sub
+				If Trim(G_GEN.G_sCodPerfil) = "" Then Exit Sub
+				' The row is shown again outside edit mode, so the linked-dialog buttons of the
+				' saved profile stay enabled while it is edited.
+				liModoEdicao = 0
+				Call gdPerfil_Click()
+				liModoEdicao = 1
+				frEdita.Caption = "Edição"
+				frEdita.Enabled = True
+				txCodPerfil.Enabled = False
+				txDenom.SetFocus()
+
+			Case "EXCLUI"
+				If Not fTemPrivilegio(crEnumPrivilegios.crPrivExclusao) Then Exit Sub
+				If Trim(txCodPerfil.Text) = "" Then Exit Sub
+				If oErr.CR_Msg(12, 292, "Exclusão") <> vbYes Then Exit Sub
+				MousePointer = VBRUN.MousePointerConstants.vbHourglass
+				With oPerfil
+					.Codigo = Trim(txCodPerfil.Text)
+					.Exclui()
+					If .Retorno <> 0 Then
+						Call oErr.CR_Msg(.Retorno, 16, "Exclusão")
+					Else
+						G_GEN.G_fPrivAlterado = True
+						oAudit.CR_aNroModulo = HSIS.NroModulo
+						Call oAudit.CR_Registra("Cad. Perfis/Exclui: " & .Codigo & "-" & txDenom.Text)
+						Call CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBCancela)
+					End If
+				End With
+
+			Case "SALVA"
+				If Not fTemPrivilegio(crEnumPrivilegios.crePrvInclusao) Then Exit Sub
+				If Trim(txCodPerfil.Text) = "" Then
+					Call oErr.CR_Msg(24, 16, "Crítica")
+					txCodPerfil.SetFocus()
+					Exit Sub
+				End If
+				If Trim(txDenom.Text) = "" Then
+					Call oErr.CR_Msg(24, 16, "Crítica")
+					txDenom.SetFocus()
+					Exit Sub
+				End If
+				MousePointer = VBRUN.MousePointerConstants.vbHourglass
+				' The privileges are read from the boxes in chkPriv index order (A, I, E, X).
+				sPriv = ""
+				For iCount = 0 To 3
+					sPriv = sPriv & CStr(chkPriv(iCount).Value)
+				Next iCount
+				With oPerfil
+					.Codigo = Trim(txCodPerfil.Text)
+					.Denominacao = txDenom.Text
+					.Descricao = txDescricao.Text
+					.Desabilitado = chkDesabilitado.Value
+					.Privilegios = sPriv
+					' The inverse of gdPerfil_Click: 0 is supervisor; otherwise 1 plus ExecSP, and 3
+					' plus ExecSP for a basic profile.
+					If chkSupervisor.Value = 1 Then
+						.Supervisor = 0
+					ElseIf chkPerfilBasico.Value = 1 Then
+						.Supervisor = 3 + chkExecSP.Value
+					Else
+						.Supervisor = 1 + chkExecSP.Value
+					End If
+					.TipoPerfil = IIf(opTpPerfil(1).Value, 1, 0)
+					' Mode 2 includes; an edited or shown profile is updated.
+					.Salva(IIf(liModoEdicao = 2, 1, 0))
+					If .Retorno <> 0 Then
+						Call oErr.CR_Msg(.Retorno, 16, "Gravação")
+					Else
+						G_GEN.G_fPrivAlterado = True
+						oAudit.CR_aNroModulo = HSIS.NroModulo
+						Call oAudit.CR_Registra("Cad. Perfis/" & IIf(liModoEdicao = 2, "Inclui", "Altera") & ": " & .Codigo & "-" & .Denominacao)
+						Call CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBCancela)
+					End If
+				End With
+
+			Case "CANCELA"
+				Call sLimpaTela()
+				liModoEdicao = 0
+				frEdita.Caption = "<>"
+				frEdita.Enabled = False
+				txCodPerfil.Enabled = False
+				If HSIS.CustomID = "CST0004" Then
+					CRTBAR1.CR_SetBarra("1222201")
+				Else
+					CRTBAR1.CR_SetBarra("1222200")
+				End If
+				Call sMostraGrid(txFiltraCodPerfil.Text)
+
+			Case "IMPRIME"
+				f77PerfisImprime.Show(1, Nothing)
+		End Select
+
+Sai:
+		MousePointer = VBRUN.MousePointerConstants.vbDefault
+		Exit Sub
+
+TrataErro:
+		Call oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Operação", 0)
+		Resume Sai
+	End Sub
+
+	''' <summary>
+	''' Only control users are checked, against the right of the profile type on screen, as the
+	''' linked-dialog buttons do.
+	''' </summary>
+	Private Function fTemPrivilegio(ByVal pTipo As crEnumPrivilegios) As Boolean
+		fTemPrivilegio = True
+		If (G_GEN.G_UsuarioControle = 1) Then
+			If opTpPerfil(0).Value = True Then
+				fTemPrivilegio = CR_f76ChecaUsrPriv(P_Priv.PerfilSist, pTipo, 0)
+			Else
+				fTemPrivilegio = CR_f76ChecaUsrPriv(P_Priv.PerfilCtrl, pTipo, 0)
+			End If
+		End If
+	End Function
+
 	Private Sub Form_Load() Handles MyBase.Load
         Dim sOpcaoTipoFolha As String 'Armazena a opção ativa ou não para Cadastro de Tipos de Folhas
         Dim sOpcaoRestrHorario As String 'Armazena a opção ativa ou não para Cadastro de Restrição de Horário

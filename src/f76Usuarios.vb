@@ -11,6 +11,8 @@ Partial Friend Class f76Usuarios
 	
 	Private lfSenhaNova As Boolean 'Indica se o conteúdo da senha foi alterado ou não
 	Private sSenha As String = "" 'Guarda a identificação da senha do usuário
+	Private sSenhaNova As String = "" 'Primeira digitação da senha nova, à espera da confirmação
+	Private fSenhaValidada As Boolean 'A primeira digitação da senha nova foi aceita
 	Private iTipoRateioProjeto As Short 'Identifica opção do módulo com mesmo nome
 	Private oPerfil As New CRSegMgr80.Perfil
 	Private oEmlCtrAvs As New o77EmlControleAviso 'variável da classe de armazenamento do controle do envio da e-mail letter
@@ -242,6 +244,190 @@ Partial Friend Class f76Usuarios
 		My.Forms.f77TipoAprovador.Show(0, Nothing)
 	End Sub
 	
+	Private Sub CRTBAR1_Clicado(ByVal Button As VBLibrary.VB6Button)
+		Dim sOper As String
+
+		On Error GoTo TrataErro
+
+		Select Case Button.Key
+			Case "SAI"
+				' The close goes through Form_QueryUnload, which offers to save pending changes.
+				VBLibrary.VB6Methods.Unload6(Me)
+				Exit Sub
+
+			Case "INCLUI"
+				If Not fTemPrivilegio(CRSegMgr80.crEnumPrivilegios.crPrivInclusao) Then Exit Sub
+				Call sLimpaTela()
+				liModoEdicao = 1
+				lfSenhaNova = False
+				Call sReiniciaSenha()
+				frEdicao.Caption = "Inclusão"
+				frEdicao.Enabled = True
+				frTipoUsuario.Enabled = True
+				Call CRTBAR1.CR_SetBarra("2221102")
+				txUsrID.SetFocus()
+
+			Case "EDITA"
+				If Not fTemPrivilegio(CRSegMgr80.crEnumPrivilegios.crPrivInclusao) Then Exit Sub
+				If lsUsrID.Trim = "" Then Exit Sub
+				liModoEdicao = 2
+				lfSenhaNova = False
+				Call sReiniciaSenha()
+				Call sMostraTela()
+				frEdicao.Caption = "Edição"
+				frEdicao.Enabled = True
+				Call CRTBAR1.CR_SetBarra("2112101")
+				txUsrNome.SetFocus()
+
+			Case "EXCLUI"
+				If Not fTemPrivilegio(CRSegMgr80.crEnumPrivilegios.crPrivExclusao) Then Exit Sub
+				If lsUsrID.Trim = "" Then Exit Sub
+				If oErr.CR_Msg(12, 292, "Exclusão") <> 6 Then Exit Sub
+				MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbHourglass
+				With oUsr
+					.Codigo = lsUsrID.Trim
+					.Exclui()
+					If .Retorno <> 0 Then
+						Call oErr.CR_Msg(.Retorno, 16, "Exclusão")
+					Else
+						G_fPrivAlterado = True
+						oAudit.CR_aNroModulo = HSIS.NroModulo
+						Call oAudit.CR_Registra("Cad. Usuários/Exclui: " & UCase(lsUsrID.Trim))
+						Call CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBCancela)
+					End If
+				End With
+
+			Case "SALVA"
+				If liModoEdicao = 0 Then Exit Sub
+				If Not fTemPrivilegio(CRSegMgr80.crEnumPrivilegios.crPrivInclusao) Then Exit Sub
+				If txUsrID.Text.Trim = "" Then
+					Call oErr.CR_Msg(24, 16, "Crítica")
+					txUsrID.SetFocus()
+					Exit Sub
+				End If
+				If txUsrNome.Text.Trim = "" Then
+					Call oErr.CR_Msg(24, 16, "Crítica")
+					txUsrNome.SetFocus()
+					Exit Sub
+				End If
+				' A new or retyped password is entered twice, as the administrator's is: the first
+				' pass validates and keeps it, the second must match before anything is written.
+				If liModoEdicao = 1 Or lfSenhaNova Then
+					If txSenha.Text.Trim = "" Then
+						Call oErr.CR_ExibeErros(520, "", vbCritical, "Crítica", 1)
+						Call sReiniciaSenha()
+						txSenha.SetFocus()
+						Exit Sub
+					End If
+					If Not fSenhaValidada Then
+						If Not oLogin.CR_ValidaSenha(txSenha.Text, txUsrID.Text.Trim) Then
+							txSenha.SetFocus()
+							Exit Sub
+						End If
+						sSenhaNova = txSenha.Text
+						fSenhaValidada = True
+						Call oErr.CR_ExibeErros(1041, "", vbOKOnly, "Crítica", 1)
+						txSenha.Text = ""
+						txSenha.SetFocus()
+						Exit Sub
+					End If
+					If txSenha.Text <> sSenhaNova Then
+						Call oErr.CR_ExibeErros(1042, "", vbCritical, "Crítica", 1)
+						Call sReiniciaSenha()
+						txSenha.Text = ""
+						txSenha.SetFocus()
+						Exit Sub
+					End If
+					sSenha = oLogin.CR_EncriptaSenha(sSenhaNova)
+					If sSenha = "" Then
+						Call oErr.CR_ExibeErros(1021, "", vbCritical, "Crítica", 1)
+						Call sReiniciaSenha()
+						Exit Sub
+					End If
+				End If
+				MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbHourglass
+				With oUsr
+					.Codigo = txUsrID.Text.Trim
+					.Nome = txUsrNome.Text
+					.Senha = sSenha
+					.SenhaTipoValidade = chkTipoValidade.Value
+					.SenhaPrazoValidade = CShort(Val(txPrazoValidade.Text))
+					.SenhaValidadeMinima = CShort(Val(txValidadeMinima.Text))
+					.SenhaTrocaProxAcesso = chkTrocaProxAcesso.Value
+					.Situacao = chkInativo.Value
+					.TipoUsuario = IIf(opTpUsuario(1).Value, 1, 0)
+					.Email = txEmailUsuario.Text
+					' Without option 9/27 the box is hidden: an edited user keeps the stored flag.
+					If sAtuAutomaticas.Trim = "1" Or liModoEdicao = 1 Then .AdmAtualizacoes = chkAdmAtu.Value
+					.TipoRateioProjeto = iTipoRateioProjeto
+					.Salva(IIf(liModoEdicao = 1, 1, 0))
+					If .Retorno <> 0 Then
+						Call oErr.CR_Msg(.Retorno, 16, "Gravação")
+						Exit Select
+					End If
+					sOper = IIf(liModoEdicao = 1, "Inclui", "Altera")
+					oAudit.CR_aNroModulo = HSIS.NroModulo
+					Call oAudit.CR_Registra("Cad. Usuários/" & sOper & ": " & UCase(.Codigo) & "-" & .Nome)
+				End With
+				' The user of option 9/18 receives the e-mail letter at the address saved here.
+				If sCodUsrCtrAvs.Trim <> "" And UCase(sCodUsrCtrAvs.Trim) = UCase(txUsrID.Text.Trim) Then
+					With oEmlCtrAvs
+						.CodUsuario = txUsrID.Text.Trim
+						.Email = txEmailUsuario.Text
+						Call .Salva()
+					End With
+				End If
+				Call CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBCancela)
+
+			Case "CANCELA"
+				Call sLimpaTela()
+				txUsrID.Enabled = False
+				liModoEdicao = 0
+				lfSenhaNova = False
+				Call sReiniciaSenha()
+				frEdicao.Caption = "<>"
+				frEdicao.Enabled = False
+				frTipoUsuario.Enabled = True
+				Call CRTBAR1.CR_SetBarra("1222201")
+				lfLoading = True
+				Call sMostraUsuarios()
+				lfLoading = False
+
+			Case "IMPRIME"
+				G_sUsrID = lsUsrID.Trim
+				f76UsuarioPermissaoImp.Show(1, Nothing)
+		End Select
+
+Sai:
+		MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbDefault
+		Exit Sub
+
+TrataErro:
+		Call oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Operação", 0)
+		Resume Sai
+	End Sub
+
+	''' <summary>Drops a first password entry, so the next save starts the confirmation again.</summary>
+	Private Sub sReiniciaSenha()
+		fSenhaValidada = False
+		sSenhaNova = ""
+	End Sub
+
+	''' <summary>
+	''' Only control users are checked, against the right of the user type on screen, as the profile
+	''' buttons do.
+	''' </summary>
+	Private Function fTemPrivilegio(ByVal pTipo As CRSegMgr80.crEnumPrivilegios) As Boolean
+		fTemPrivilegio = True
+		If G_UsuarioControle = 1 Then
+			If opTpUsuario(0).Value = True Then
+				fTemPrivilegio = CR_f76ChecaUsrPriv(P_Priv.UsuariosSist, pTipo, 0)
+			Else
+				fTemPrivilegio = CR_f76ChecaUsrPriv(P_Priv.UsuariosCtrl, pTipo, 0)
+			End If
+		End If
+	End Function
+
 	Private Sub Form_Load() Handles MyBase.Load
 		Call setaHelpContextID(Me)
 		On Error GoTo TrataErro

@@ -246,6 +246,132 @@ L1:
 
     End Sub
 	
+    Private Sub CRTBAR1_Clicado(ByVal Button As VBLibrary.VB6Button)
+
+        Dim pReg As CRRegConexao
+        Dim vPInd As Short
+
+        On Error GoTo L1
+
+        Select Case Button.Key
+
+            Case "SAI"
+
+                ' Form_QueryUnload checks the default record and writes the file.
+                VBLibrary.VB6Methods.Unload6(Me)
+                Exit Sub
+
+            Case "INCLUI"
+
+                sLimpaTela()
+                liModoEdicao = 1
+                sHabilitaEdicao("Inclusão")
+                CRTBAR1.CR_SetBarra("22211")
+
+            Case "EDITA"
+
+                If oReg Is Nothing Then Exit Sub
+                If Not oReg.Ativo Then Exit Sub
+                sLimpaTela()
+                liModoEdicao = 2
+                sMostraDados()
+                sHabilitaEdicao("Edição")
+
+            Case "EXCLUI"
+
+                If oReg Is Nothing Then Exit Sub
+                If CR77Lib.oErr.CR_Msg(12, 292, "Exclusão") <> MsgBoxResult.Yes Then Exit Sub
+                ' The record stays in the list as "<Removido>" and is written inactive.
+                oReg.Ativo = False
+                oReg.DSNDefault = 0
+                lfAlterou = True
+                oReg = Nothing
+                sLimpaTela()
+                sExibeLista()
+                CRTBAR1.CR_SetBarra("122220")
+
+            Case "SALVA"
+
+                If liModoEdicao = 0 Then Exit Sub
+                If cbTipoBD.ListIndex < 0 Or Trim(txNomeFonte.Text) = "" Then
+                    CR77Lib.oErr.CR_Msg(24, 16, "Crítica")
+                    Exit Sub
+                End If
+                If Not fChecaSenha(txUsrPWD.Text) Then
+                    txUsrPWD.SetFocus()
+                    Exit Sub
+                End If
+                ' A data source appears once in the list.
+                vPInd = fPesqReg(Trim(txNomeFonte.Text))
+                If vPInd > 0 And (liModoEdicao = 1 Or vPInd <> liPtr) Then
+                    CR77Lib.oErr.CR_Msg(15, 16, "Crítica")
+                    txNomeFonte.SetFocus()
+                    Exit Sub
+                End If
+
+                If liModoEdicao = 1 Then
+                    oReg = New CRRegConexao()
+                    oRegs.Add(oReg)
+                End If
+                With oReg
+                    .TipoBD = cbTipoBD.ListIndex
+                    .Metodo = IIf(optMetodo(1).Value, 1, 0)
+                    .FonteDados = Trim(txNomeFonte.Text)
+                    .UserID = txUsrID.Text
+                    .UserPWD = txUsrPWD.Text
+                    .Trusted = (chkDSNCnxSegura.Value = VBLibrary.VBRUN.CheckBoxConstants.vbChecked)
+                    .DSNDefault = chkDefault.Value
+                    .PathBD = txACCPath.Text
+                    .OleDBNET = chkSetOLEDBNET.Value
+                    .Servidor = txServer.Text
+                    .PersistSecInfo = chkPersisteSI.Value
+                    .UseSPAppRole = chkUseSPAppRole.Value
+                End With
+
+                ' Only one record is the default: marking this one unmarks the others.
+                If oReg.DSNDefault = 1 Then
+                    For vPInd = 1 To CShort(oRegs.Count)
+                        pReg = oRegs.Item(CInt(vPInd))
+                        If Not pReg Is oReg Then pReg.DSNDefault = 0
+                    Next vPInd
+                End If
+
+                lfAlterou = True
+                oReg = Nothing
+                sLimpaTela()
+                sExibeLista()
+                CRTBAR1.CR_SetBarra("122220")
+
+            Case "CANCELA"
+
+                sLimpaTela()
+                CRTBAR1.CR_SetBarra("122220")
+
+        End Select
+
+Sai_Clicado:
+
+        Exit Sub
+
+L1:
+        CR_s77ExibeMsg(Err, "Operação")
+        Resume Sai_Clicado
+
+    End Sub
+
+    ''' <summary>Opens the record fields for typing; the ODBC list is read when it gets the focus.</summary>
+    Private Sub sHabilitaEdicao(ByVal pTitulo As String)
+
+        frEdicao.Caption = pTitulo
+        frEdicao.Enabled = True
+        cbTipoBD.Enabled = True
+        lblTipoBD.Enabled = True
+        optMetodo(0).Enabled = True
+        optMetodo(1).Enabled = True
+        lfDSNAlterado = True
+
+    End Sub
+
 	Private Sub Form_Load() Handles MyBase.Load
 		
         CR77Lib.setaHelpContextID(Me)

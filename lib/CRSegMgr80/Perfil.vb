@@ -31,42 +31,60 @@ Namespace CRSegMgr80
             End Get
         End Property
 
-        Public ReadOnly Property Denominacao As String
+        Public Property Denominacao As String
             Get
                 Return mDenominacao
             End Get
+            Set(value As String)
+                mDenominacao = value
+            End Set
         End Property
 
-        Public ReadOnly Property Descricao As String
+        Public Property Descricao As String
             Get
                 Return mDescricao
             End Get
+            Set(value As String)
+                mDescricao = value
+            End Set
         End Property
 
-        Public ReadOnly Property Privilegios As String
+        Public Property Privilegios As String
             Get
                 Return mPrivilegios
             End Get
+            Set(value As String)
+                mPrivilegios = value
+            End Set
         End Property
 
         ''' <summary>0 supervisor; 1/2 normal profile without/with ExecSP; 3/4 basic profile.</summary>
-        Public ReadOnly Property Supervisor As Short
+        Public Property Supervisor As Short
             Get
                 Return mSupervisor
             End Get
+            Set(value As Short)
+                mSupervisor = value
+            End Set
         End Property
 
         ''' <summary>0 Sistema, 1 Controle (NULL reads as Sistema).</summary>
-        Public ReadOnly Property TipoPerfil As Short
+        Public Property TipoPerfil As Short
             Get
                 Return mTipoPerfil
             End Get
+            Set(value As Short)
+                mTipoPerfil = value
+            End Set
         End Property
 
-        Public ReadOnly Property Desabilitado As Short
+        Public Property Desabilitado As Short
             Get
                 Return mDesabilitado
             End Get
+            Set(value As Short)
+                mDesabilitado = value
+            End Set
         End Property
 
         Public ReadOnly Property PerfilCodEmpresa As String
@@ -188,6 +206,20 @@ Namespace CRSegMgr80
 
         Public Sub LeProximo()
             mRetorno = Avanca(rsPerfil, AddressOf Carrega)
+        End Sub
+
+        ''' <summary>
+        ''' Stores profile Codigo with its fields: pModo 1 includes it, any other mode updates it.
+        ''' Retorno 0, 15 when an included code exists, 45 when an updated one doesn't, 2 on error.
+        ''' </summary>
+        Public Sub Salva(pModo As Short)
+            mRetorno = Grava("SIS_PERFIL", "Codigo", Codigo, pModo, {"Denominacao", "Descricao", "Desabilitado", "Privilegios", "Supervisor", "TipoPerfil"},
+                             mDenominacao, mDescricao, mDesabilitado, mPrivilegios, mSupervisor, mTipoPerfil)
+        End Sub
+
+        ''' <summary>Removes profile Codigo with its links and its users' links; Retorno as Salva.</summary>
+        Public Sub Exclui()
+            mRetorno = Remove("SIS_PERFIL", "Codigo", Codigo, Vinculos.Select(Function(t) "SIS_PERFIL_" & t).Concat({"SIS_USUARIO_PERFIL"}), "CodPerfil")
         End Sub
 
         ''' <summary>Every company, linked to the profile or not.</summary>

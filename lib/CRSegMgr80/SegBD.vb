@@ -23,6 +23,7 @@ Namespace CRSegMgr80
                 Dim tipo As ADODB.DataTypeEnum = ADODB.DataTypeEnum.adVarChar
                 If TypeOf v Is Short Then tipo = ADODB.DataTypeEnum.adSmallInt
                 If TypeOf v Is Integer Then tipo = ADODB.DataTypeEnum.adInteger
+                If TypeOf v Is Date Then tipo = ADODB.DataTypeEnum.adDBTimeStamp
                 cmd.Parameters.Append(cmd.CreateParameter("", tipo, ADODB.ParameterDirectionEnum.adParamInput, 0, v))
             Next
             Return cmd
@@ -80,6 +81,54 @@ Namespace CRSegMgr80
                 If modo = 1 Then
                     Executa(Sessao, "INSERT INTO " & tabela & " (" & colunas & ") VALUES (?" & New String(","c, c.Length - 1).Replace(",", ",?") & ")", valores)
                 End If
+                Return 0
+            Catch
+                Return 2
+            End Try
+        End Function
+
+        ''' <summary>
+        ''' Writes the row of tabela whose key column chave holds valorChave: pModo 1 inserts it (15
+        ''' when the key exists), any other mode updates it (45 when it doesn't). Columns the table
+        ''' lacks are left out. Returns the Retorno: 0, 15, 45, or 2 on error.
+        ''' </summary>
+        Friend Function Grava(tabela As String, chave As String, valorChave As Object, pModo As Short, colunas As String(), ParamArray valores() As Object) As Short
+            Try
+                Dim existe As Boolean = Not Consulta(Sessao, "SELECT " & chave & " FROM " & tabela & " WHERE " & chave & " = ?", valorChave).EOF
+                If pModo = 1 AndAlso existe Then Return 15
+                If pModo <> 1 AndAlso Not existe Then Return 45
+                Dim rs As ADODB.Recordset = Consulta(Sessao, "SELECT * FROM " & tabela & " WHERE 1 = 0")
+                Dim nomes As New List(Of String), vals As New List(Of Object)
+                For i As Integer = 0 To colunas.Length - 1
+                    For j As Integer = 0 To rs.Fields.Count - 1
+                        If LCase(rs.Fields(j).Name) = LCase(colunas(i)) Then nomes.Add(colunas(i)) : vals.Add(valores(i))
+                    Next
+                Next
+                If pModo = 1 Then
+                    nomes.Insert(0, chave)
+                    vals.Insert(0, valorChave)
+                    Executa(Sessao, "INSERT INTO " & tabela & " (" & String.Join(", ", nomes) & ") VALUES (?" & New String(","c, nomes.Count - 1).Replace(",", ", ?") & ")", vals.ToArray())
+                Else
+                    vals.Add(valorChave)
+                    Executa(Sessao, "UPDATE " & tabela & " SET " & String.Join(" = ?, ", nomes) & " = ? WHERE " & chave & " = ?", vals.ToArray())
+                End If
+                Return 0
+            Catch
+                Return 2
+            End Try
+        End Function
+
+        ''' <summary>
+        ''' Deletes the row of tabela whose key column chave holds valor, then the rows of the tables
+        ''' vinculos whose column colVinculo holds it. Returns 0, 45 when the row doesn't exist, 2 on
+        ''' error.
+        ''' </summary>
+        Friend Function Remove(tabela As String, chave As String, valor As Object, vinculos As IEnumerable(Of String), colVinculo As String) As Short
+            Try
+                If Executa(Sessao, "DELETE FROM " & tabela & " WHERE " & chave & " = ?", valor) = 0 Then Return 45
+                For Each t As String In vinculos
+                    Executa(Sessao, "DELETE FROM " & t & " WHERE " & colVinculo & " = ?", valor)
+                Next
                 Return 0
             Catch
                 Return 2

@@ -27,69 +27,99 @@ Namespace CRSegMgr80
             End Get
         End Property
 
-        Public ReadOnly Property Nome As String
+        Public Property Nome As String
             Get
                 Return mNome
             End Get
+            Set(value As String)
+                mNome = value
+            End Set
         End Property
 
         ''' <summary>The password as stored.</summary>
-        Public ReadOnly Property Senha As String
+        Public Property Senha As String
             Get
                 Return mSenha
             End Get
+            Set(value As String)
+                mSenha = value
+            End Set
         End Property
 
         ''' <summary>1 = the password never expires.</summary>
-        Public ReadOnly Property SenhaTipoValidade As Short
+        Public Property SenhaTipoValidade As Short
             Get
                 Return mSenhaTipoValidade
             End Get
+            Set(value As Short)
+                mSenhaTipoValidade = value
+            End Set
         End Property
 
-        Public ReadOnly Property SenhaPrazoValidade As Short
+        Public Property SenhaPrazoValidade As Short
             Get
                 Return mSenhaPrazoValidade
             End Get
+            Set(value As Short)
+                mSenhaPrazoValidade = value
+            End Set
         End Property
 
-        Public ReadOnly Property SenhaValidadeMinima As Short
+        Public Property SenhaValidadeMinima As Short
             Get
                 Return mSenhaValidadeMinima
             End Get
+            Set(value As Short)
+                mSenhaValidadeMinima = value
+            End Set
         End Property
 
-        Public ReadOnly Property SenhaTrocaProxAcesso As Short
+        Public Property SenhaTrocaProxAcesso As Short
             Get
                 Return mSenhaTrocaProxAcesso
             End Get
+            Set(value As Short)
+                mSenhaTrocaProxAcesso = value
+            End Set
         End Property
 
         ''' <summary>0 active, 1 inactive.</summary>
-        Public ReadOnly Property Situacao As Short
+        Public Property Situacao As Short
             Get
                 Return mSituacao
             End Get
+            Set(value As Short)
+                mSituacao = value
+            End Set
         End Property
 
         ''' <summary>0 Sistema, 1 Controle.</summary>
-        Public ReadOnly Property TipoUsuario As Short
+        Public Property TipoUsuario As Short
             Get
                 Return mTipoUsuario
             End Get
+            Set(value As Short)
+                mTipoUsuario = value
+            End Set
         End Property
 
-        Public ReadOnly Property Email As String
+        Public Property Email As String
             Get
                 Return mEmail
             End Get
+            Set(value As String)
+                mEmail = value
+            End Set
         End Property
 
         ''' <summary>0 where the optional column is absent.</summary>
-        Public ReadOnly Property AdmAtualizacoes As Short
+        Public Property AdmAtualizacoes As Short
             Get
                 Return mAdmAtualizacoes
             End Get
+            Set(value As Short)
+                mAdmAtualizacoes = value
+            End Set
         End Property
 
         ''' <summary>The current profile of the BuscaPerfil cursor.</summary>
@@ -138,6 +168,32 @@ Namespace CRSegMgr80
 
         Public Sub BuscaProximoUsuario()
             mRetorno = Avanca(rsUsuario, AddressOf Carrega)
+        End Sub
+
+        ''' <summary>
+        ''' Stores user Codigo with its fields (Senha as given, already encrypted): pModo 1 includes
+        ''' it, any other mode updates it. A new password also goes to the history (SIS_USUARIO_SENHA).
+        ''' Retorno 0, 15 when an included code exists, 45 when an updated one doesn't, 2 on error.
+        ''' </summary>
+        Public Sub Salva(pModo As Short)
+            Dim anterior As String = ""
+            Try
+                Dim rs As ADODB.Recordset = Consulta(Sessao, "SELECT Senha FROM SIS_USUARIO WHERE Codigo = ?", Codigo)
+                If Not rs.EOF Then anterior = Texto(rs.Fields(0).Value)
+                mRetorno = Grava("SIS_USUARIO", "Codigo", Codigo, pModo, {"Nome", "Senha", "SenhaTipoValidade", "SenhaPrazoValidade", "SenhaValidadeMinima",
+                                 "SenhaTrocaProxAcesso", "Situacao", "TipoUsuario", "Email", "AdmAtualizacoes"}, mNome, mSenha, mSenhaTipoValidade,
+                                 mSenhaPrazoValidade, mSenhaValidadeMinima, mSenhaTrocaProxAcesso, mSituacao, mTipoUsuario, mEmail, mAdmAtualizacoes)
+                If mRetorno = 0 AndAlso mSenha <> anterior Then
+                    Executa(Sessao, "INSERT INTO SIS_USUARIO_SENHA (CodUsuario, DataHora, Senha) VALUES (?, ?, ?)", Codigo, Now, mSenha)
+                End If
+            Catch
+                mRetorno = 2
+            End Try
+        End Sub
+
+        ''' <summary>Removes user Codigo with its profiles, password history and access record; Retorno as Salva.</summary>
+        Public Sub Exclui()
+            mRetorno = Remove("SIS_USUARIO", "Codigo", Codigo, {"SIS_USUARIO_PERFIL", "SIS_USUARIO_SENHA", "SIS_USUARIO_ACESSO"}, "CodUsuario")
         End Sub
 
         ''' <summary>A cursor over the profiles of user Codigo (BuscaProximoPerfil steps).</summary>
