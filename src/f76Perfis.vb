@@ -341,7 +341,9 @@ Partial Friend Class f76Perfis
 
 			Case "EDITA"
 				If Not fTemPrivilegio(crEnumPrivilegios.crePrvInclusao) Then Exit Sub
-				If Trim(G_GEN.G_sCodPerfil) = "" Then Exit Sub
+				' The grid's row must still be the chosen profile (a refill of the grid moves it).
+				gdPerfil.Col = 0
+				If Trim(G_GEN.G_sCodPerfil) = "" Or gdPerfil.Text <> G_GEN.G_sCodPerfil Then Exit Sub
 				' The row is shown again outside edit mode, so the linked-dialog buttons of the
 				' saved profile stay enabled while it is edited.
 				liModoEdicao = 0
