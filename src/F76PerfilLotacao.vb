@@ -62,14 +62,14 @@ Friend Class f76PerfilLotacao
             ' Removal passes Filial (0) as the last argument, while inclusion in PL1_Change passes
             ' LOTACAO (1).
             .ProcessaVincLotacao(G_GEN.G_sCodPerfil, G_GEN.G_sCodEmp, G_GEN.G_iCodFilial, G_GEN.G_sCodLot, Filial)
-            If .Retorno = 0 Then
-                sMostraTela()
-            End If
             ' Unlike inclusion, the changed flag and audit entry are written whatever Retorno
-            ' holds; only the list refresh depends on it.
+            ' holds; only the list refresh depends on it (and it selects another lotação).
             G_GEN.G_fPrivAlterado = True
             oAudit.CR_aNroModulo = HSIS.NroModulo
             oAudit.CR_Registra("Perfil/Empresa/Filial/Lotação/Exclui: " & G_GEN.G_sCodPerfil & " - " & G_GEN.G_sCodEmp & " - " & G_GEN.G_iCodFilial & " - " & G_GEN.G_sCodLot)
+            If .Retorno = 0 Then
+                sMostraTela()
+            End If
         End With
         MousePointer = VBRUN.MousePointerConstants.vbDefault
     End Sub

@@ -327,10 +327,13 @@ Partial Friend Class f76Perfis
 
 			Case "INCLUI"
 				If Not fTemPrivilegio(crEnumPrivilegios.crePrvInclusao) Then Exit Sub
+				' The privilege boxes take frPriv's state, read as off while frEdita is off: the frame
+				' comes first and the boxes are set again for the new profile.
+				frEdita.Enabled = True
+				Call sSetPrivilegios("")
 				Call sLimpaTela()
 				liModoEdicao = 2
 				frEdita.Caption = "Inclusão"
-				frEdita.Enabled = True
 				txCodPerfil.Enabled = True
 				If HSIS.CustomID = "CST0004" Then
 					CRTBAR1.CR_SetBarra("2221102")
@@ -346,11 +349,11 @@ Partial Friend Class f76Perfis
 				If Trim(G_GEN.G_sCodPerfil) = "" Or gdPerfil.Text <> G_GEN.G_sCodPerfil Then Exit Sub
 				' The row is shown again outside edit mode, so the linked-dialog buttons of the
 				' saved profile stay enabled while it is edited.
+				frEdita.Enabled = True
 				liModoEdicao = 0
 				Call gdPerfil_Click()
 				liModoEdicao = 1
 				frEdita.Caption = "Edição"
-				frEdita.Enabled = True
 				txCodPerfil.Enabled = False
 				txDenom.SetFocus()
 
@@ -384,6 +387,8 @@ Partial Friend Class f76Perfis
 					txDenom.SetFocus()
 					Exit Sub
 				End If
+				' Profile codes are upper case: the links, replication and duplication use them so.
+				If liModoEdicao = 2 Then txCodPerfil.Text = UCase(txCodPerfil.Text)
 				MousePointer = VBRUN.MousePointerConstants.vbHourglass
 				' The privileges are read from the boxes in chkPriv index order (A, I, E, X).
 				sPriv = ""
@@ -432,7 +437,8 @@ Partial Friend Class f76Perfis
 				Call sMostraGrid(txFiltraCodPerfil.Text)
 
 			Case "IMPRIME"
-				f77PerfisImprime.Show(1, Nothing)
+				' An MDI child, like the index screen it opens: shown modeless.
+				f77PerfisImprime.Show(0, Nothing)
 		End Select
 
 Sai:
@@ -607,14 +613,15 @@ TrataErro:
                     txDescricao.Text = .Descricao
                     chkDesabilitado.Value = .Desabilitado
                     G_GEN.G_sPrivPerfil = .Privilegios
-                    ' Supervisor carries two flags. 0 means supervisor, with ExecSP on. Otherwise
-                    ' ExecSP is Supervisor minus 1, so 1 gives ExecSP 0 and 2 gives ExecSP 1.
+                    ' Supervisor carries three flags. 0 means supervisor, with ExecSP on. Otherwise
+                    ' 1/2 is a profile and 3/4 a basic profile, without/with ExecSP.
                     If .Supervisor = 0 Then
                         chkSupervisor.Value = 1
                         chkExecSP.Value = 1
                     Else
                         chkSupervisor.Value = 0
-                        chkExecSP.Value = .Supervisor - 1
+                        chkPerfilBasico.Value = IIf(.Supervisor >= 3, 1, 0)
+                        chkExecSP.Value = (.Supervisor - 1) Mod 2
                     End If
                     If .TipoPerfil = 0 Then
                         opTpPerfil(0).Value = True
