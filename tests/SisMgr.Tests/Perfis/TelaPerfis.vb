@@ -149,6 +149,7 @@ Public MustInherit Class BasePerfis
     Private ReadOnly mTemp As String = CR77LibLogin.HSIS.DiretorioTemp
     Private ReadOnly mTrilha As Boolean = CR77LibLogin.HSIS.GeraTrilha
     Private ReadOnly mSysAdmin As Boolean = CR77LibLogin.HSIS.SysAdmin
+    Private ReadOnly mRegConexao As CRCfgMgr80.CRRegConexao = CR77Lib.CR_oRegConexao
     Protected ReadOnly Pasta As String = IO.Path.Combine(IO.Path.GetTempPath(), "pf" & Guid.NewGuid().ToString("N")) & IO.Path.DirectorySeparatorChar
 
     Public Sub New()
@@ -166,6 +167,7 @@ Public MustInherit Class BasePerfis
         Db.Sql("INSERT INTO SIS_RECURSO_SISTEMA (NroModulo, ItemKey, RootKey, Descricao, Indentacao, PrivilegiosPadrao, Opcional) VALUES " &
                "(3, 'R0300', 'ROOT', 'Cargos', 0, '1000', 0), (3, 'R0301', 'R0300', 'Tabela de Cargos', 1, '1110', 0), (3, 'R0302', 'R0301', 'Faixas', 2, '1110', 0)")
         Db.Sql("INSERT INTO SIS_CUSTOMIZACAO (NroModulo, Identificacao, Titulo, PrivilegiosPadrao) VALUES (3, 'PFREL', 'Relatório PF', '1001')")
+        IO.Directory.CreateDirectory(Pasta)
         CR77LibLogin.HSIS.DiretorioTemp = Pasta
         CR77LibLogin.HSIS.GeraTrilha = True
     End Sub
@@ -177,6 +179,7 @@ Public MustInherit Class BasePerfis
         CR77LibLogin.HSIS.DiretorioTemp = mTemp
         CR77LibLogin.HSIS.GeraTrilha = mTrilha
         CR77LibLogin.HSIS.SysAdmin = mSysAdmin
+        CR77Lib.CR_oRegConexao = mRegConexao
         G_GEN.G_UsuarioControle = mControle
         If IO.Directory.Exists(Pasta) Then IO.Directory.Delete(Pasta, True)
     End Sub
