@@ -141,8 +141,6 @@ Erro_sMontaTela:
   End Sub
 
   Private Sub Grid1_Click() Handles Grid1.Click
-    ' A payroll code that is not a number does not fit the branch number it is kept in.
-    On Error Resume Next
     With Grid1
       .Col = 0
       If .Text = "" Then Exit Sub

@@ -163,7 +163,7 @@ Public MustInherit Class BasePerfis
         Db.Sql("INSERT INTO FILIAL (filCodEmpresa, filNroFilial, filNomeFilial, filHabilitado) VALUES ('P81', 1, 'Matriz', 0), ('P81', 2, 'Campinas', NULL), ('P81', 3, 'Fechada', 1)")
         Db.Sql("INSERT INTO LOTACAO (lotCodEmpresa, lotCodLotacao, lotDenominacao) VALUES ('P80', 'PFL1', 'Diretoria'), ('P80', 'PFL2', 'Produção')")
         Db.Sql("INSERT INTO TIPO_PESSOA (tppCodTipoPessoa, tppDenominacao) VALUES ('PFE', 'Empregado'), ('PFT', 'Terceiro')")
-        Db.Sql("INSERT INTO TIPOFOLHA (tflCodFolha, tflDenominRotina) VALUES ('PF13', 'Décimo Terceiro'), ('PFM', 'Mensal')")
+        Db.Sql("INSERT INTO TIPOFOLHA (tflCodFolha, tflDenominRotina) VALUES ('8813', 'Décimo Terceiro'), ('8801', 'Mensal')")
         Db.Sql("INSERT INTO SIS_RECURSO_SISTEMA (NroModulo, ItemKey, RootKey, Descricao, Indentacao, PrivilegiosPadrao, Opcional) VALUES " &
                "(3, 'R0300', 'ROOT', 'Cargos', 0, '1000', 0), (3, 'R0301', 'R0300', 'Tabela de Cargos', 1, '1110', 0), (3, 'R0302', 'R0301', 'Faixas', 2, '1110', 0)")
         Db.Sql("INSERT INTO SIS_CUSTOMIZACAO (NroModulo, Identificacao, Titulo, PrivilegiosPadrao) VALUES (3, 'PFREL', 'Relatório PF', '1001')")
@@ -197,7 +197,7 @@ Public MustInherit Class BasePerfis
         Db.Sql("DELETE FROM SIS_RECURSO_SISTEMA WHERE NroModulo = 3")
         Db.Sql("DELETE FROM SIS_CUSTOMIZACAO WHERE NroModulo = 3")
         Db.Sql("DELETE FROM TIPO_PESSOA WHERE tppCodTipoPessoa LIKE 'PF%'")
-        Db.Sql("DELETE FROM TIPOFOLHA WHERE tflCodFolha LIKE 'PF%'")
+        Db.Sql("DELETE FROM TIPOFOLHA WHERE tflCodFolha LIKE '88%'")
         Db.Sql("DELETE FROM LOTACAO WHERE lotCodEmpresa = 'P80'")
         Db.Sql("DELETE FROM FILIAL WHERE filCodEmpresa IN ('P81', 'P82')")
         Db.Sql("DELETE FROM EMPRESA_DESCRITOR WHERE dcrCodEmpresa = 'P81'")

@@ -169,13 +169,13 @@ Public Class VinculosTests
     <Fact>
     Public Sub TiposDeFolha_MarcaEDesmarcaComDuploClique()
         Ui.Responde(Of f76PerfilFolha)(Sub(f)
-                                           Clica(f.Grid1, "PF13", True)
-                                           Clica(f.Grid1, "PFM", True)
-                                           Clica(f.Grid1, "PF13", True)
+                                           Clica(f.Grid1, "8813", True)
+                                           Clica(f.Grid1, "8801", True)
+                                           Clica(f.Grid1, "8813", True)
                                        End Sub)
         NaTela("PF1", Sub(t) Clica(t.cmdTpFolha))
-        Assert.Equal({"PFM"}, Texto("SELECT CodFolha FROM SIS_PERFIL_FOLHA WHERE CodPerfil = 'PF1'"))
-        Assert.Equal({"Perfil/Folha/Inclui: PF1-PF13-Décimo Terceiro", "Perfil/Folha/Inclui: PF1-PFM-Mensal", "Perfil/Folha/Exclui: PF1-PF13-Décimo Terceiro"}, Auditoria("Perfil/Folha/"))
+        Assert.Equal({"8801"}, Texto("SELECT CodFolha FROM SIS_PERFIL_FOLHA WHERE CodPerfil = 'PF1'"))
+        Assert.Equal({"Perfil/Folha/Inclui: PF1-8813-Décimo Terceiro", "Perfil/Folha/Inclui: PF1-8801-Mensal", "Perfil/Folha/Exclui: PF1-8813-Décimo Terceiro"}, Auditoria("Perfil/Folha/"))
     End Sub
 
     <Fact>
