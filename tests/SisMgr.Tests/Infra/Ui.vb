@@ -30,10 +30,10 @@ Public Module Ui
                                         ' Under Mono, the end of a nested loop (Sub Main's Load6 after a
                                         ' dialog) also ends this one: it runs again until the tests end.
                                         Dim fim As Boolean
-                                        AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() c.BeginInvoke(New Action(Sub()
-                                                                                                                              fim = True
-                                                                                                                              Application.ExitThread()
-                                                                                                                          End Sub))
+                                        AddHandler AppDomain.CurrentDomain.DomainUnload, Sub()
+                                                                                             fim = True
+                                                                                             c.BeginInvoke(New Action(AddressOf Application.ExitThread))
+                                                                                         End Sub
                                         Do
                                             Application.Run()
                                         Loop Until fim
