@@ -34,5 +34,6 @@ xvfb-run -a mono "$runner" tests/SisMgr.Tests/bin/Release/net48/SisMgr.Tests.dll
 rc=${PIPESTATUS[0]}
 total=$(grep -oP 'Total: \K[0-9]+' "$log" | tail -1); failed=$(grep -oP 'Failed: \K[0-9]+' "$log" | tail -1); errors=$(grep -oP 'Errors: \K[0-9]+' "$log" | tail -1)
 total=${total:-0}; failed=$((${failed:-0} + ${errors:-0})); [ "$rc" -ne 0 ] && [ "$failed" -eq 0 ] && failed=1
-echo "$((total - ${failed})) passed, ${failed} failed"
+passed=$((total - failed)); [ "$passed" -lt 0 ] && passed=0
+echo "$passed passed, $failed failed"
 [ "$rc" -eq 0 ]

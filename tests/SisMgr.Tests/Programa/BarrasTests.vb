@@ -167,7 +167,8 @@ Public Class BarrasTests
                        f.Close()
                    End Try
                End Sub)
-        Assert.Equal({"THA1|10/01/2024 09:30:00|Gerenciador do Sistema|EST|dentro", "THA1|21/01/2024 23:00:00|Gerenciador do Sistema|EST|último dia"}, grade)
+        Dim modulo As String = CR77Lib.CR_vModulo(9).Nome
+        Assert.Equal({"THA1|10/01/2024 09:30:00|" & modulo & "|EST|dentro", "THA1|21/01/2024 23:00:00|" & modulo & "|EST|último dia"}, grade)
         Assert.Empty(mMsgs)
     End Sub
 
