@@ -198,7 +198,7 @@ TrataErro:
 			.CancelError = True
 			On Error Resume Next
 			.Action = 1
-			vNomeArquivo = VB.Left(.FileName, InStrRev(.FileName, "\"))
+			vNomeArquivo = VB.Left(.FileName, InStrRev(.FileName, IO.Path.DirectorySeparatorChar))
 			
 		End With
 		

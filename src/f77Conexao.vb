@@ -645,6 +645,7 @@ L1:
         Dim ProcEdit As System.Diagnostics.Process
         Dim ProcInfo As System.Diagnostics.ProcessStartInfo
 
+        On Error GoTo L1
         ProcInfo = New System.Diagnostics.ProcessStartInfo()
 
         ProcInfo.UseShellExecute = True
@@ -660,6 +661,9 @@ L1:
 
         ' Ativa a carga de DSNs
         lfDSNAlterado = True
+        Exit Sub
+L1:
+        CR_s77ExibeMsg(Err, "Gerenciador ODBC")
     End Sub
 	
 	Private Sub sLimpaTela()
