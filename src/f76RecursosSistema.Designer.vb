@@ -295,7 +295,6 @@ Partial Class f76RecursosSistema
         'f76RecursosSistema
         '
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
-        Me.AutoSize = True
         Me.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
         Me.ClientSize = New System.Drawing.Size(620, 584)
         Me.Controls.Add(Me.CRTBAR1)

@@ -487,12 +487,12 @@ Trata_Erro:
 
                     txCodLotacao.Text = sCodLotacao
                     lblNomeLotacao.Caption = .LDenominacao
-                    lblNomeUsuario1.Caption = CR77Lib.oModObj.CR_fGetNomeUsuario(.CodUsuario1)
-                    lblNomeUsuario2.Caption = CR77Lib.oModObj.CR_fGetNomeUsuario(.CodUsuario2)
-                    lblNomeUsuario3.Caption = CR77Lib.oModObj.CR_fGetNomeUsuario(.CodUsuario3)
                     txCodAprovador1.Text = .CodUsuario1
                     txCodAprovador2.Text = .CodUsuario2
                     txCodAprovador3.Text = .CodUsuario3
+                    lblNomeUsuario1.Caption = CR77Lib.oModObj.CR_fGetNomeUsuario(.CodUsuario1)
+                    lblNomeUsuario2.Caption = CR77Lib.oModObj.CR_fGetNomeUsuario(.CodUsuario2)
+                    lblNomeUsuario3.Caption = CR77Lib.oModObj.CR_fGetNomeUsuario(.CodUsuario3)
                     ' This uses the same format as the cbFilial entries built in sCarregaFiliais.
                     txfilial.Text = CR77Lib.oLib.CR_fAjustaDireita(CStr(iNroFilial), 4, "0") & " - " & CR_fGetNomeFilial(iNroFilial, sCodEmp)
                     cbFilial.Enabled = False
