@@ -81,7 +81,7 @@ CRTBAR1_Clicado_err:
 
         Me.Top = 45
         Me.Left = 45
-        Call CRTBAR1.CR_SetBarra("000221")
+        Call CRTBAR1.CR_SetBarra("0002201")
         ' The form is shown before the tree is filled, so it is visible while loading.
         Me.Show()
         Report1 = New CRRelMgr80.CRGerenciadorRelatorios

@@ -32,10 +32,9 @@ Namespace CRToolBar80
     End Enum
 
     ''' <summary>
-    ''' The screens' toolbar: INCLUI, EDITA, EXCLUI, SALVA, CANCELA, IMPRIME, IMPRIME as the
+    ''' The screens' toolbar: INCLUI, EDITA, EXCLUI, SALVA, CANCELA, HISTORICO, IMPRIME as the
     ''' CR_SetBarra string sets them, and SAI, always shown and enabled. Clicado hands the
-    ''' button's upper-case key to the form. Position 6 (crTBHistorico) prints too: it is the
-    ''' only print button of the resources screen ("000221").
+    ''' button's upper-case key to the form.
     ''' </summary>
     Public Class CRTBAR
         Inherits UserControl
@@ -43,8 +42,8 @@ Namespace CRToolBar80
 
         Public Event Clicado(ByVal button As VB6Button)
 
-        Private Shared ReadOnly Chaves() As String = {"INCLUI", "EDITA", "EXCLUI", "SALVA", "CANCELA", "IMPRIME", "IMPRIME", "SAI"}
-        Private Shared ReadOnly Titulos() As String = {"Inclui", "Edita", "Exclui", "Salva", "Cancela", "Imprime", "Imprime", "Sai"}
+        Private Shared ReadOnly Chaves() As String = {"INCLUI", "EDITA", "EXCLUI", "SALVA", "CANCELA", "HISTORICO", "IMPRIME", "SAI"}
+        Private Shared ReadOnly Titulos() As String = {"Inclui", "Edita", "Exclui", "Salva", "Cancela", "Histórico", "Imprime", "Sai"}
         Private ReadOnly mBarra As New ToolStrip With {.Dock = DockStyle.Fill, .GripStyle = ToolStripGripStyle.Hidden}
         Private ReadOnly mBotoes(7) As ToolStripButton
         ' One digit per position of the string (SAI, the eighth button, is not in it).
@@ -125,6 +124,7 @@ Namespace CRToolBar80
                     Case "EXCLUI" : p.Color = Color.Red : g.DrawLine(p, 3, 3, 13, 13) : g.DrawLine(p, 13, 3, 3, 13)
                     Case "SALVA" : g.FillRectangle(Brushes.SteelBlue, 2, 2, 12, 12) : g.FillRectangle(Brushes.White, 5, 3, 6, 4)
                     Case "CANCELA" : p.Color = Color.Red : g.DrawEllipse(p, 2, 2, 12, 12) : g.DrawLine(p, 4, 12, 12, 4)
+                    Case "HISTORICO" : g.DrawEllipse(p, 2, 2, 12, 12) : g.DrawLine(p, 8, 8, 8, 4) : g.DrawLine(p, 8, 8, 11, 8)
                     Case "IMPRIME" : g.FillRectangle(Brushes.DimGray, 1, 6, 14, 6) : g.DrawRectangle(Pens.DimGray, 4, 2, 8, 12)
                     Case Else : p.Color = Color.SaddleBrown : g.DrawRectangle(p, 2, 2, 8, 12) : g.DrawLine(p, 7, 8, 15, 8)
                 End Select

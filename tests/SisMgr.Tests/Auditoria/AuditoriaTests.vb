@@ -5,7 +5,7 @@ Imports Xunit
 Public Class AuditoriaTests
     Implements IDisposable
 
-    Private ReadOnly mMsgs As List(Of String) = Mensagens()
+    Private ReadOnly mMsgs As List(Of String) = Respostas()
 
     Public Sub New()
         Limpa()
@@ -60,7 +60,7 @@ Public Class AuditoriaTests
                                                f.grLog.Row = i
                                                If f.grLog.Text <> "" Then grade.Add(f.grLog.Text)
                                            Next
-                                           f.CRTBAR1.CR_ClicaBotao(CType(9, crEnumTBBotoes))
+                                           Barra(f.CRTBAR1, "Imprime")
                                            impresso = Pedido("rgaudi")
                                        End Sub)
         Assert.Equal({"Cad. Usuários/Inclui: X"}, grade)

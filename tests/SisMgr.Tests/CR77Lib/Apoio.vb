@@ -9,12 +9,12 @@ Public Module Apoio
         Return antes
     End Function
 
-    ''' <summary>Answers every message box with OK (Yes to the texts in pSim) and keeps its text.</summary>
-    Public Function Mensagens(ParamArray pSim() As String) As List(Of String)
+    ''' <summary>Answers every message box with OK and keeps its text.</summary>
+    Public Function Mensagens() As List(Of String)
         Dim lista As New List(Of String)
         VBLibrary.VB6Methods.MsgBoxAnswer = Function(texto, botoes, titulo)
                                                  lista.Add(texto)
-                                                 Return If(pSim.Contains(texto), MsgBoxResult.Yes, MsgBoxResult.Ok)
+                                                 Return MsgBoxResult.Ok
                                              End Function
         Return lista
     End Function

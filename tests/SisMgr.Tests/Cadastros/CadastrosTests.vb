@@ -5,7 +5,7 @@ Imports Xunit
 Public Class CadastrosTests
     Implements IDisposable
 
-    Private ReadOnly mMsgs As List(Of String) = Mensagens()
+    Private ReadOnly mMsgs As List(Of String) = Respostas()
 
     Public Sub New()
         Dispose()
@@ -37,7 +37,7 @@ Public Class CadastrosTests
                        recursos = Nos(f.OL1).Select(Function(n) n.Text).ToArray()
                        ClicaNo(f.OL1, "Funcionários")
                        privilegios = f.lblRecurso.Caption & " " & String.Concat(Enumerable.Range(0, 4).Select(Function(i) f.chkPriv(i).Value))
-                       f.CRTBAR1.CR_ClicaBotao(crEnumTBBotoes.crTBHistorico)
+                       Barra(f.CRTBAR1, "Imprime")
                        impresso = Pedido("rgrcst")
                    Finally
                        f.Close()

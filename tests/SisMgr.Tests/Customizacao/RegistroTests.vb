@@ -5,7 +5,7 @@ Imports Xunit
 Public Class RegistroTests
     Implements IDisposable
 
-    Private ReadOnly mMsgs As List(Of String) = Mensagens("Confirma a exclusão?")
+    Private ReadOnly mMsgs As List(Of String) = Respostas("Confirma a exclusão?")
 
     Public Sub New()
         Limpa()

@@ -56,24 +56,4 @@ Public Module Telas
         Return linhas.Select(Function(x) x.Text).ToArray()
     End Function
 
-    ''' <summary>Every node, depth first.</summary>
-    Public Function Nos(tv As TreeView) As List(Of TreeNode)
-        Dim lista As New List(Of TreeNode)
-        Dim desce As Action(Of TreeNodeCollection) = Sub(c)
-                                                          For Each n As TreeNode In c
-                                                              lista.Add(n)
-                                                              desce(n.Nodes)
-                                                          Next
-                                                      End Sub
-        desce(tv.Nodes)
-        Return lista
-    End Function
-
-    ''' <summary>A user's click on the text of the node whose text starts with pTexto.</summary>
-    Public Sub ClicaNo(tv As TreeView, pTexto As String)
-        Dim n As TreeNode = Nos(tv).First(Function(x) x.Text.StartsWith(pTexto))
-        GetType(TreeView).GetMethod("OnNodeMouseClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tv,
-            {New TreeNodeMouseClickEventArgs(n, MouseButtons.Left, 1, n.Bounds.Left + 1, n.Bounds.Top + 1)})
-    End Sub
-
 End Module

@@ -7,7 +7,7 @@ Imports Xunit
 Public Class UsuariosTests
     Implements IDisposable
 
-    Private ReadOnly mMsgs As List(Of String) = Mensagens("Confirma a exclusão?")
+    Private ReadOnly mMsgs As List(Of String) = Respostas("Confirma a exclusão?")
 
     Public Sub New()
         Limpa()
@@ -227,7 +227,7 @@ Public Class UsuariosTests
         Try
             Ui.Responde(Of SisMgr.f76UsuarioPermissaoImp)(Sub(p)
                                                               Dim imprime = Sub(nome As String)
-                                                                                p.CRTBAR1.CR_ClicaBotao(CType(9, crEnumTBBotoes))
+                                                                                Barra(p.CRTBAR1, "Imprime")
                                                                                 Dim linhas As String() = Pedido(nome)
                                                                                 pedidos.Add(nome & " " & linhas.FirstOrDefault(Function(l) l.StartsWith("SelectionFormula=")))
                                                                             End Sub
@@ -241,7 +241,7 @@ Public Class UsuariosTests
                                                           End Sub)
             Ui.Run(Sub()
                        Dim f As SisMgr.f76Usuarios = Usuarios("TU1", False)
-                       f.CRTBAR1.CR_ClicaBotao(CType(9, crEnumTBBotoes))
+                       Barra(f.CRTBAR1, "Imprime")
                        f.Close()
                    End Sub)
         Finally
