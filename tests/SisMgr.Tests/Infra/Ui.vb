@@ -77,15 +77,15 @@ Public Module Ui
     End Function
 
     ''' <summary>
-    ''' Answers the next window of type TForm: once one shows, runs acao on it on the UI thread; acao
-    ''' closes it (the window is closed anyway if acao leaves it open or fails). Call it before the
-    ''' action that opens the window.
+    ''' Answers the next window of type TForm (the latest one shown): once one shows, runs acao on
+    ''' it on the UI thread; acao closes it (the window is closed anyway if acao leaves it open or
+    ''' fails). Call it before the action that opens the window.
     ''' </summary>
     Public Sub Responde(Of TForm As Form)(acao As Action(Of TForm))
         Run(Sub()
                 Dim tm As New System.Windows.Forms.Timer With {.Interval = 50}
                 AddHandler tm.Tick, Sub()
-                                        Dim f As TForm = Application.OpenForms.OfType(Of TForm)().FirstOrDefault(Function(x) x.Visible)
+                                        Dim f As TForm = Application.OpenForms.OfType(Of TForm)().LastOrDefault(Function(x) x.Visible)
                                         If f Is Nothing Then Return
                                         tm.Dispose()
                                         Try

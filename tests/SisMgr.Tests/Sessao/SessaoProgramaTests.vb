@@ -8,7 +8,7 @@ Imports Xunit
 Public Class SessaoProgramaTests
     Implements IDisposable
 
-    Private Shared ReadOnly Pasta As String = IO.Path.Combine(IO.Path.GetTempPath(), "sismgr-sessao")
+    Friend Shared ReadOnly Pasta As String = IO.Path.Combine(IO.Path.GetTempPath(), "sismgr-sessao")
     Private ReadOnly mPastas() As String = {CR77LibLogin.HSIS.DiretorioRoot, CR77LibLogin.HSIS.DiretorioTemp}
 
     Public Sub New()
@@ -25,7 +25,7 @@ Public Class SessaoProgramaTests
     ''' Closes the main window as Arquivo › Sair does, ends the session, empties the configuration
     ''' (read again: no system folder) and removes the session's rows.
     ''' </summary>
-    Private Shared Sub Limpa()
+    Friend Shared Sub Limpa()
         VB6Methods.MsgBoxAnswer = Function(t, b, ti) MsgBoxResult.Yes
         ' The default form instances are the UI thread's.
         Ui.Run(Sub()
@@ -44,7 +44,7 @@ Public Class SessaoProgramaTests
         Next
     End Sub
 
-    Private Shared ReadOnly Property Tela As MDIGen
+    Friend Shared ReadOnly Property Tela As MDIGen
         Get
             Return Global.SisMgr.My.MyProject.Forms.MDIGen
         End Get
@@ -52,11 +52,12 @@ Public Class SessaoProgramaTests
 
     ''' <summary>
     ''' What Configurações › Configuração do Sistema and its Relação de Conexões save: the system
-    ''' folder and a default PostgreSQL record of the test cluster.
+    ''' folder (ending in a separator, as the folder picker gives it) and a default PostgreSQL
+    ''' record of the test cluster.
     ''' </summary>
-    Private Shared Sub Configura(Optional confirmaEncerramento As String = "0")
+    Friend Shared Sub Configura(Optional confirmaEncerramento As String = "0")
         Dim cfg As New CRCfgMgr80.CRGerenciadorConfiguracao
-        cfg.CR_SalvaCfgAplicativo("8.0", New CRCfgMgr80.CRCfgAplicativo With {.CR_DirSistema = Pasta, .CR_ConfEncerraModulo = confirmaEncerramento})
+        cfg.CR_SalvaCfgAplicativo("8.0", New CRCfgMgr80.CRCfgAplicativo With {.CR_DirSistema = Pasta & IO.Path.DirectorySeparatorChar, .CR_ConfEncerraModulo = confirmaEncerramento})
         GravaConexao()
     End Sub
 
@@ -83,7 +84,7 @@ Public Class SessaoProgramaTests
     ''' passwords, and waits for the main window. Main may stay in the main window's own message loop
     ''' (VB6Methods.Load6) until the window is unloaded, as the program does.
     ''' </summary>
-    Private Shared Sub Inicia(ParamArray senhas() As String)
+    Friend Shared Sub Inicia(ParamArray senhas() As String)
         Responde(senhas)
         Ui.Run(Sub()
                    Dim tm As New System.Windows.Forms.Timer With {.Interval = 1}
