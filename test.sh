@@ -30,7 +30,7 @@ for f in db/schema.sql db/seed.sql; do psql -d "$SISMGR_PGDATABASE" -f "$f" || f
 dotnet build SisMgr.sln -c Release -nologo -v q || fail "build failed"
 runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
 log=$(mktemp)
-xvfb-run -a mono "$runner" tests/SisMgr.Tests/bin/Release/net48/SisMgr.Tests.dll -noshadow 2>&1 | tee "$log"
+xvfb-run -a -n $((100 + $$ % 800)) mono "$runner" tests/SisMgr.Tests/bin/Release/net48/SisMgr.Tests.dll -noshadow 2>&1 | tee "$log"
 rc=${PIPESTATUS[0]}
 total=$(grep -oP 'Total: \K[0-9]+' "$log" | tail -1); failed=$(grep -oP 'Failed: \K[0-9]+' "$log" | tail -1); errors=$(grep -oP 'Errors: \K[0-9]+' "$log" | tail -1)
 total=${total:-0}; failed=$((${failed:-0} + ${errors:-0})); [ "$rc" -ne 0 ] && [ "$failed" -eq 0 ] && failed=1
