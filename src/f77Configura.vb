@@ -89,7 +89,7 @@ Friend Class f77Configura
         ' DsnInformado lives in the registry under LocalMachine, not in the configuration manager.
         ' If the key cannot be opened, the option is not written, and fAtualiza still returns
         ' True.
-        oReg = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\\Mitadex\\" & CR77LibLogin.HSIS.VERSAO & "\\Aplicativo", True)
+        oReg = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Mitadex\" & CR77LibLogin.HSIS.VERSAO & "\Aplicativo", True)
         If Not IsNothing(oReg) Then
             ' Stored as 1 or 0. Form_Load treats only "1" as checked, so a missing value reads
             ' back as unchecked.
@@ -221,7 +221,7 @@ Err_Trap:
                 chkMostraTituloToolbar.Value = .CR_MostraTituloToolbar
             End With
         End If
-        oReg = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\\Mitadex\\" & CR77LibLogin.HSIS.VERSAO & "\\Aplicativo", True)
+        oReg = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Mitadex\" & CR77LibLogin.HSIS.VERSAO & "\Aplicativo", True)
         If Not IsNothing(oReg) Then
             sRegtTest = oReg.GetValue("DsnInformado")
             If Trim(sRegtTest) = "1" Then

@@ -8,7 +8,7 @@ Partial Public Class AdministracaoTests
 
     ''' <summary>
     ''' J35: Configuração do Sistema refuses to save without the application folder (message 17);
-    ''' saved, the settings are read back on the next opening.
+    ''' saved, the settings are read back on the next opening, also once the registry has flushed.
     ''' </summary>
     <Fact>
     Public Sub Configuracao_RecusaSemDiretorioDaAplicacaoESalvaERele()
@@ -29,6 +29,10 @@ Partial Public Class AdministracaoTests
                        .CRTBAR1.CR_ClicaBotao(crEnumTBBotoes.crTBSalva)
                        VB6Methods.Unload6(Janelas.f77Configura)
                    End With
+               End Sub)
+        ' Read back after Mono's registry has written what it holds (3 s after a change).
+        Threading.Thread.Sleep(3500)
+        Ui.Run(Sub()
                    Tela.mnuConfigOpc(0).PerformClick()
                    With Janelas.f77Configura
                        lidos = {.txDSNRelats.Text, .txUsuario.Text, .txDirSistema.Text, .txDirTemp.Text, .txTpPesDefault.Text, CStr(.chkConfirmaEncerraMod.Value)}
