@@ -17,6 +17,8 @@ Public Module Ui
 
     Private mUi As Control
     Private mErroResposta As Exception
+    ' The waiting answers' timers, held so that they are not collected.
+    Private ReadOnly mEsperas As New HashSet(Of Threading.Timer)
 
     Private Function Fila() As Control
         SyncLock GetType(Ui)
@@ -76,28 +78,42 @@ Public Module Ui
         Return r
     End Function
 
+    ''' <summary>Posts the action to the UI thread's loop and returns; Sub Main starts so, as from a loop.</summary>
+    Public Sub Posta(acao As Action)
+        Fila().BeginInvoke(acao)
+    End Sub
+
     ''' <summary>
     ''' Answers the next window of type TForm (the latest one shown): once one shows, runs acao on
     ''' it on the UI thread; acao closes it (the window is closed anyway if acao leaves it open or
-    ''' fails). Call it before the action that opens the window.
+    ''' fails). Call it before the action that opens the window. It looks every 50 ms through
+    ''' posted calls, which any loop of the UI thread runs: under Mono, a WinForms timer may stop
+    ''' ticking once a nested loop has ended.
     ''' </summary>
     Public Sub Responde(Of TForm As Form)(acao As Action(Of TForm))
-        Run(Sub()
-                Dim tm As New System.Windows.Forms.Timer With {.Interval = 50}
-                AddHandler tm.Tick, Sub()
-                                        Dim f As TForm = Application.OpenForms.OfType(Of TForm)().LastOrDefault(Function(x) x.Visible)
-                                        If f Is Nothing Then Return
-                                        tm.Dispose()
-                                        Try
-                                            acao(f)
-                                        Catch ex As Exception
-                                            mErroResposta = ex
-                                        Finally
-                                            If Not f.IsDisposed AndAlso f.Visible Then f.Close()
-                                        End Try
-                                    End Sub
-                tm.Start()
-            End Sub)
+        Dim feito As Boolean, tm As Threading.Timer = Nothing
+        Dim olha As Action = Sub()
+                                 If feito Then Return
+                                 Dim f As TForm = Application.OpenForms.OfType(Of TForm)().LastOrDefault(Function(x) x.Visible)
+                                 If f Is Nothing Then Return
+                                 feito = True
+                                 tm.Dispose()
+                                 SyncLock mEsperas
+                                     mEsperas.Remove(tm)
+                                 End SyncLock
+                                 Try
+                                     acao(f)
+                                 Catch ex As Exception
+                                     mErroResposta = ex
+                                 Finally
+                                     If Not f.IsDisposed AndAlso f.Visible Then f.Close()
+                                 End Try
+                             End Sub
+        tm = New Threading.Timer(Sub(o) If Not feito Then Posta(olha))
+        SyncLock mEsperas
+            mEsperas.Add(tm)
+        End SyncLock
+        tm.Change(50, 50)
     End Sub
 
 End Module

@@ -86,17 +86,11 @@ Public Class SessaoProgramaTests
     ''' </summary>
     Friend Shared Sub Inicia(ParamArray senhas() As String)
         Responde(senhas)
-        Ui.Run(Sub()
-                   Dim tm As New System.Windows.Forms.Timer With {.Interval = 1}
-                   AddHandler tm.Tick, Sub()
-                                           tm.Dispose()
-                                           G_Main.Main()
-                                       End Sub
-                   tm.Start()
-               End Sub)
+        Ui.Posta(AddressOf G_Main.Main)
         Dim limite As Date = Now.AddSeconds(60)
         Do Until Ui.Run(Function() Global.SisMgr.My.MyProject.Forms.m_MDIGen IsNot Nothing AndAlso Tela.Visible)
-            Assert.True(Now < limite, "Sub Main did not show the main window.")
+            Assert.True(Now < limite, "Sub Main did not show the main window; open: " & Ui.Run(Function() String.Join(", ",
+                        Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form)().Select(Function(f) f.GetType().Name & "(" & f.Text & ")"))))
             Threading.Thread.Sleep(50)
         Loop
     End Sub
