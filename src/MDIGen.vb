@@ -652,7 +652,7 @@ Falha:
             If I_RestricaoHorario = 1 And HSIS.UsrNivel <> 0 Then 'não verifica se for administrador do sistema
 
                 ' A True result locks at once and records the restricted-hour entry. On False, the
-                ' inactivity limit decides when it is set.
+                ' inactivity limit decides when it is set; without one the tick never locks.
                 If Not oModObj.CR_f77VerificaRestrHorario(HSIS.UsrNome, I_ProcGeracaoAtivo) Then
 
                     If I_TempoMaxInatividade > 0 Then 'se tiver restrição de horário verifica o tempo
@@ -664,6 +664,8 @@ Falha:
                         Else
                             oAudit.CR_Registra("Módulo bloqueado por limite do tempo de inatividade")
                         End If
+                    Else
+                        Exit Sub
                     End If
 
                     'está entrando fora do horário válido

@@ -259,11 +259,11 @@ Private Sub Form_Load() Handles MyBase.Load
 		.BuscaVincModulo(G_GEN.G_sCodPerfil)
 		Do While .Retorno = 0 
 			' Module 14 is never listed. Modules 9 and 21 are listed only when G_UsuarioControle
-			' is nonzero and G_iTipoPerfil is 0; every other module only in the remaining cases.
+			' and G_iTipoPerfil are nonzero; every other module only in the remaining cases.
 			' Optional modules also need CR_f76ExisteModulo to return non-empty text.
 			If .PerfilNroModulo <> 14 Then
 				If G_GEN.G_UsuarioControle <> 0 Then
-					If G_GEN.G_iTipoPerfil <> 0 Then
+					If G_GEN.G_iTipoPerfil = 0 Then
 						
 						If .PerfilNroModulo <> 9 And .PerfilNroModulo <> 21 Then
 							

@@ -222,10 +222,10 @@ Namespace CRSegMgr80
             mRetorno = Remove("SIS_PERFIL", "Codigo", Codigo, Vinculos.Select(Function(t) "SIS_PERFIL_" & t).Concat({"SIS_USUARIO_PERFIL"}), "CodPerfil")
         End Sub
 
-        ''' <summary>Every company, linked to the profile or not.</summary>
+        ''' <summary>Every company, the ones linked to the profile first.</summary>
         Public Sub BuscaVincEmpresa(pCodPerfil As String)
             AbreVinculo("SELECT e.empCodEmpresa AS CodEmpresa, e.empRazaoSocial AS NomeEmpresa, v.CodPerfil AS Codigo FROM EMPRESA e" &
-                " LEFT JOIN SIS_PERFIL_EMPRESA v ON v.CodEmpresa = e.empCodEmpresa AND v.CodPerfil = ? ORDER BY e.empCodEmpresa", pCodPerfil)
+                " LEFT JOIN SIS_PERFIL_EMPRESA v ON v.CodEmpresa = e.empCodEmpresa AND v.CodPerfil = ? ORDER BY v.CodPerfil IS NULL, e.empCodEmpresa", pCodPerfil)
         End Sub
 
         ''' <summary>Every enabled branch of the company, linked to the profile or not.</summary>

@@ -125,6 +125,16 @@ Partial Public Class AdministracaoTests
         Assert.Equal({"Login " & CR77Lib.CR_vModulo(9).Nome, "Módulo bloqueado por entrada em horário restrito", "Módulo desbloqueado"}, Ui.Run(Function() Auditoria("TA1")))
     End Sub
 
+    ''' <summary>J05: with the hour restriction on, outside a restricted period and with no idle limit, the timer doesn't lock.</summary>
+    <Fact>
+    Public Sub Bloqueio_ForaDoHorarioRestritoSemLimiteDeInatividadeNaoBloqueia()
+        Apoio.Opcao(10, "1")
+        Entra("TA1", "ta123456")
+        Threading.Thread.Sleep(2500)
+        Ui.Run(Sub() Assert.True(Tela.mnuConfig.Enabled))
+        Assert.Equal({"Login " & CR77Lib.CR_vModulo(9).Nome}, Ui.Run(Function() Auditoria("TA1")))
+    End Sub
+
     ''' <summary>J08: Ajuda › Procurar ajuda and "Grava a tela" say that their outside program can't be started.</summary>
     <Fact>
     Public Sub AjudaEGravaTela_DizemQueOProgramaNaoPodeSerIniciado()

@@ -64,7 +64,7 @@ Public Class CopiaEImpressaoTests
     Public Sub Imprime_SeteOpcoesEAsLinhasDosPerfis()
         CR77LibLogin.HSIS.CustomID = "CST0004"
         CR77Lib.CR_oRegConexao = New CRCfgMgr80.CRRegConexao With {.FonteDados = "sismgr"}
-        Vinculo("EMPRESA", "CodEmpresa", "PF1", "P81")
+        Vinculo("EMPRESA", "CodEmpresa", "PF1", "P82")
         Vinculo("MODULO", "NroModulo", "PF1", 3S)
         Vinculo("TIPOPESSOA", "CodTipoPessoa", "PF1", "PFE")
         Vinculo("RECURSO", "NroModulo, CodRecurso, Privilegio", "PF1", 3S, "R0301", "1000")
@@ -91,7 +91,7 @@ Public Class CopiaEImpressaoTests
         Assert.Equal({"RPerfilDescricao.txt", "RPerfilEmpModTipoPessoa.txt", "RPerfilEmpresas.txt", "RPerfilFuncionarios.txt", "RPerfilIndice.txt", "RPerfilRecursos.txt",
                       "rgpedp.txt", "rgpeep.txt", "rgpefp.txt", "rgpein.txt", "rgpere.txt", "rgpevi.txt"}, IO.Directory.GetFiles(Pasta).Select(Function(a) IO.Path.GetFileName(a)).OrderBy(Function(a) a, StringComparer.Ordinal))
         Assert.Contains("SelectionFormula={SIS_PERFIL.Codigo} IN ['PF1','PF2','']", IO.File.ReadAllLines(Pasta & "RPerfilDescricao.txt"))
-        Assert.Equal({"1|P81 - Alfa PF|PF1|Perfil um|1|1|-1", "1|P82 - Beta PF|PF1|Perfil um|0|1|-1", "2|3 - Cargos|PF1|Perfil um|1|1|-1",
+        Assert.Equal({"1|P81 - Alfa PF|PF1|Perfil um|0|1|-1", "1|P82 - Beta PF|PF1|Perfil um|1|1|-1", "2|3 - Cargos|PF1|Perfil um|1|1|-1",
                       "3|PFE - Empregado|PF1|Perfil um|1|1|-1", "3|PFT - Terceiro|PF1|Perfil um|0|1|-1",
                       "4|3 - Cargos-R0300|PF1|Perfil um|-1|-1|-1", "4|3 - Tabela de Cargos-R0301|PF1|Perfil um|1|0|-1", "4|3 - Faixas-R0302|PF1|Perfil um|0|0|-1"},
                      Texto("SELECT PFLTIPOITEM, PFLDESCRICAOITEM, PFLCOD_01, PFLDESC_01, PFLVINC_01, PFLVINC_02, PFLVINC_03 FROM SIS_PERFIL_VINCULOS_TMP" &
