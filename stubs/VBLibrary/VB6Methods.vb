@@ -11,7 +11,7 @@ Namespace VBLibrary
 
         Public Shared Function MsgBox6(prompt As Object, Optional buttons As MsgBoxStyle = MsgBoxStyle.OkOnly, Optional title As Object = Nothing) As MsgBoxResult
             If MsgBoxAnswer IsNot Nothing Then Return MsgBoxAnswer("" & prompt, buttons, "" & title)
-            Return MsgBox(prompt, buttons, title)
+            Return MsgBox(prompt, buttons, If(title, Reflection.Assembly.GetEntryAssembly()?.GetName().Name))
         End Function
 
         ''' <summary>VB6 Load: raises the form's Load without showing it. Called last in Sub Main, it runs

@@ -27,6 +27,7 @@ Public Class VinculosTests
                                              Clica(f.Grid1, "P82", True)
                                              Clica(f.Grid1, "P82", True)
                                              linhas = Grade(f.Grid1, f.picOK)
+                                             Assert.Equal(255, DirectCast(f.picOK.Picture, Drawing.Bitmap).GetPixel(8, 8).A)
                                          End Sub)
         NaTela("PF1", Sub(t) Clica(t.cmdEmpresas))
         Assert.Equal({"P81|Alfa PF|x", "P82|Beta PF|"}, linhas.Where(Function(l) l.StartsWith("P8")))
@@ -142,6 +143,24 @@ Public Class VinculosTests
         Assert.Equal({"R0301|1110", "R0302|1110"}, Texto("SELECT CodRecurso, Privilegio FROM SIS_PERFIL_RECURSO WHERE CodPerfil = 'PF1' ORDER BY 1"))
         Assert.Equal({"PFREL|1001"}, Texto("SELECT CodRecurso, Privilegio FROM SIS_PERFIL_CUSTOM WHERE CodPerfil = 'PF1'"))
         Assert.Equal({"Recursos", "Cargos     (A---)", "Tabela de Cargos     (AIE-)", "Faixas     (AIE-)", "Customizações Externas", "Relatório PF     (A--X)"}, rotulos)
+    End Sub
+
+    ''' <summary>Control mode: a Sistema profile lists its modules but 9 and 21, a Controle profile only those, as the modules screen grants them.</summary>
+    <Fact>
+    Public Sub Recursos_ModoControleListaOsModulosDoTipoDoPerfil()
+        G_GEN.G_UsuarioControle = 1
+        CR77LibLogin.HSIS.SysAdmin = True
+        NovoPerfil("PFC", "Controle", 1, "1100")
+        Db.Sql("UPDATE SIS_PERFIL SET TipoPerfil = 1 WHERE Codigo = 'PFC'")
+        Respostas()
+        Dim modulos As New List(Of String)
+        For Each p As String In {"PF1", "PFC"}
+            Vinculo("MODULO", "NroModulo", p, 3S)
+            Vinculo("MODULO", "NroModulo", p, 9S)
+            Ui.Responde(Of f76PerfilRecursos)(Sub(f) modulos.Add(p & ":" & String.Join(",", Enumerable.Range(0, f.cbModulo.ListCount).Select(Function(i) f.cbModulo.ItemData(i)))))
+            NaTela(p, Sub(t) Clica(t.cmdRecursos))
+        Next
+        Assert.Equal({"PF1:3", "PFC:9"}, modulos)
     End Sub
 
     <Fact>
