@@ -381,7 +381,7 @@ Module G_Main
 			' The refusal is audited under company "000" before logging out.
 			If Not llcRetorno Then
 				oAudit.CR_aCodEmpresa = "000"
-                oAudit.CR_Registra("Entrada " & CR_vModulo(HSIS.NroModulo).Nome & " Cancelada por excesso de estações" & CR_vModulo(HSIS.NroModulo).Nome)
+                oAudit.CR_Registra("Entrada " & CR_vModulo(HSIS.NroModulo).Nome & " Cancelada por excesso de estações")
 				GoTo ErrHandler
 			End If
 			llcRetorno = oModObj.CR_f77SalvaEntradaModulo(HSIS.UsrNome, HSIS.NomeEstacao, HSIS.NroModulo)

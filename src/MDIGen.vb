@@ -458,7 +458,7 @@ Partial Friend Class MDIGen
 
             If Not RespOk Then
                 oAudit.CR_aCodEmpresa = "000"
-                Call oAudit.CR_Registra("Entrada " & CR_vModulo(HSIS.NroModulo).Nome & " Cancelada por excesso de estações" & CR_vModulo(HSIS.NroModulo).Nome)
+                Call oAudit.CR_Registra("Entrada " & CR_vModulo(HSIS.NroModulo).Nome & " Cancelada por excesso de estações")
 
                 GoTo Falha
             End If
