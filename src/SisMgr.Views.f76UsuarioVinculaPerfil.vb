@@ -92,21 +92,21 @@ LABEL_ERR:
                             ' example, "00101002" gives company "01" from positions 4-5 and branch
                             ' "002" from 6-8. The match is an exact string compare, so "2" will
                             ' not match "002".
-                            If Mid(.Codigo, 4, 2) = txCodEmpresa.Text And Mid(.Codigo, 6, 3) = txNroFilial.Text Then
+                            If .Desabilitado = 0 And Mid(.Codigo, 4, 2) = txCodEmpresa.Text And Mid(.Codigo, 6, 3) = txNroFilial.Text Then
                                 List1.AddItem(.Codigo & " - " & .Denominacao, -1)
                                 List1.Selected(List1.NewIndex) = False
                             End If
                         End If
                     Else
                         If .TipoPerfil = 1 Then
-                            If Mid(.Codigo, 4, 2) = txCodEmpresa.Text And Mid(.Codigo, 6, 3) = txNroFilial.Text Then
+                            If .Desabilitado = 0 And Mid(.Codigo, 4, 2) = txCodEmpresa.Text And Mid(.Codigo, 6, 3) = txNroFilial.Text Then
                                 List1.AddItem(.Codigo & " - " & .Denominacao, -1)
                                 List1.Selected(List1.NewIndex) = False
                             End If
                         End If
                     End If
                 Else
-                    If Mid(.Codigo, 4, 2) = txCodEmpresa.Text And Mid(.Codigo, 6, 3) = txNroFilial.Text Then
+                    If .Desabilitado = 0 And Mid(.Codigo, 4, 2) = txCodEmpresa.Text And Mid(.Codigo, 6, 3) = txNroFilial.Text Then
                         List1.AddItem(.Codigo & " - " & .Denominacao, -1)
                         List1.Selected(List1.NewIndex) = False
                     End If
@@ -188,9 +188,9 @@ LABEL_ERR:
 
         ' Forces the bar to end full whatever rounding Progresso carried.
         ProgresBar.Value = 100
-        cmdExecuta.Enabled = True
 
 LABEL_FIM:
+        cmdExecuta.Enabled = True
         Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbDefault
         Exit Sub
 

@@ -147,7 +147,7 @@ Public Class UsuariosTests
     Public Sub Cst0004_VinculaEmLotePorEmpresaEFilial()
         CR77LibLogin.HSIS.CustomID = "CST0004"
         NovoUsuario("TU1")
-        Db.Sql("INSERT INTO SIS_PERFIL (Codigo, Denominacao, Desabilitado) VALUES ('TUP01002', 'Filial 2', 0), ('TUP01003', 'Filial 3', 0)")
+        Db.Sql("INSERT INTO SIS_PERFIL (Codigo, Denominacao, Desabilitado) VALUES ('TUP01002', 'Filial 2', 0), ('TUP01003', 'Filial 3', 0), ('TUQ01002', 'Desabilitado', 1)")
         Dim filtrados As String() = Nothing, vinculados As String() = Nothing
         Ui.Responde(Of SisMgr.f76UsuarioVinculaPerfil)(Sub(v)
                                                            v.txCodEmpresa.Text = "01"
