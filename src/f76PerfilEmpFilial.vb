@@ -68,6 +68,7 @@ Friend Class f76PerfilEmpFilial
         Next i
         ' The grid is rebuilt from the stored links instead of flipping pictures row by row.
         Call sMontaTela()
+        If chkSetReset.Value = 0 Then cmdLotacoes.Enabled = False
 
         MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbDefault
     End Sub
