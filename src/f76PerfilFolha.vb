@@ -141,12 +141,14 @@ Erro_sMontaTela:
   End Sub
 
   Private Sub Grid1_Click() Handles Grid1.Click
+    Dim sCodFolha As String = ""
+    Dim sNomeFolha As String = ""
     With Grid1
       .Col = 0
       If .Text = "" Then Exit Sub
-      G_GEN.G_iCodFilial = .Text
+      sCodFolha = .Text
       .Col = 1
-      G_GEN.G_sNomeFilial = .Text
+      sNomeFolha = .Text
       .Col = 2
     End With
 
