@@ -478,6 +478,8 @@ Private Sub sCarregaRecursos()
 						' The customization's own privilege is passed as its default too. Any
 						' granted digit is therefore shown as a letter.
 						sPrivPerfil = fExibePrivilegios(.PerfilPrivRecurso, G_GEN.G_sPrivPerfil, .PerfilPrivRecurso)
+					Else
+						sPrivPerfil = "----"
 					End If
 				End With 
 				
