@@ -246,9 +246,8 @@ Trata_Erro:
         ' Forces the bar to the end in case the rounded steps fall short.
         ProgresBar.Value = 100
 
-        Me.cmdExecuta.Enabled = True
-
 Sai_Trata_Erro:
+        Me.cmdExecuta.Enabled = True
 
         Me.MousePointer = VBRUN.MousePointerConstants.vbDefault
         Exit Sub
