@@ -161,7 +161,7 @@ Partial Friend Class f76Perfis
                         cmdTpFolha.Enabled = True
                     Else
                         chkSupervisor.Value = 0
-                        chkSupervisor.Enabled = True
+                        chkSupervisor.Enabled = False
                         cmdEmpresas.Enabled = False
                         cmdTpPessoas.Enabled = False
                         cmdTpFolha.Enabled = False

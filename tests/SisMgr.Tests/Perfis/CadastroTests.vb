@@ -103,6 +103,7 @@ Public Class CadastroTests
                         End Sub)
         Assert.Equal({"1|2"}, Texto("SELECT TipoPerfil, Supervisor FROM SIS_PERFIL WHERE Codigo = 'PFC'"))
         Assert.Contains("PFC|(C) Controle|Não|Sim", linhas)
+        NaTela("PFC", Sub(t) Assert.False(t.chkSupervisor.Enabled))
     End Sub
 
 End Class
