@@ -224,6 +224,8 @@ Sub_err:
 
         On Error Resume Next
 
+        If lfLoading Then Exit Sub
+
         Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbHourglass
 
         Call sSetaFrame(False)
@@ -396,27 +398,25 @@ Sub_err:
 
         On Error Resume Next
 
-        Dim liPrivilegios As Short
         Dim i As Short
         Dim liPriv As Short
 
         Dim str01 As String
 
-        ' The text is read as a number and padded on the right to four digits, so "11" becomes
-        ' 1100. Digits 1 to 4 then set chkPriv items 0 to 3 in turn, so 1010 checks the first and
-        ' third boxes.
-        liPrivilegios = CShort(pPriv)
-        str01 = Trim(CStr(liPrivilegios))
+        ' The text is padded on the right to four digits, so "11" becomes "1100" and "0110" keeps
+        ' its leading zero. Digits 1 to 4 then set chkPriv items 0 to 3 in turn, so 1010 checks the
+        ' first and third boxes.
+        str01 = Trim(pPriv)
         liPriv = Len(str01)
 
         If liPriv < 4 Then
 
-            liPrivilegios = CShort(CStr(liPrivilegios) + New String("0"c, 4 - liPriv))
+            str01 = str01 + New String("0"c, 4 - liPriv)
 
         End If
 
         For i = 1 To 4
-            liPriv = CShort(Mid(CStr(liPrivilegios), i, 1))
+            liPriv = CShort(Mid(str01, i, 1))
             chkPriv.Item(i - 1).Value = liPriv
         Next i
 

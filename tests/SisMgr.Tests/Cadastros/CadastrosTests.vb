@@ -26,7 +26,7 @@ Public Class CadastrosTests
     <Fact>
     Public Sub Recursos_ArvorePrivilegiosPadraoEImpressao()
         Db.Sql("INSERT INTO SIS_RECURSO_SISTEMA (NroModulo, ItemKey, RootKey, Descricao, Indentacao, PrivilegiosPadrao, Opcional, CustomID) VALUES " &
-               "(4, 'R0400', 'ROOT', 'Pessoal', 0, '1000', 0, NULL), (4, 'R0401', 'R0400', 'Funcionários', 1, '1010', 0, NULL), " &
+               "(4, 'R0400', 'ROOT', 'Pessoal', 0, '1000', 0, NULL), (4, 'R0401', 'R0400', 'Funcionários', 1, '0110', 0, NULL), " &
                "(4, 'R0402', 'R0400', 'Admissão Coletiva', 1, '1100', 1, 'ADMCOLETIVA'), (5, 'R0500', 'ROOT', 'Recrutamento', 0, '1000', 0, NULL)")
         Dim modulos As String() = Nothing, recursos As String() = Nothing, privilegios As String = "", impresso As String() = Nothing
         Ui.Run(Sub()
@@ -45,7 +45,7 @@ Public Class CadastrosTests
                End Sub)
         Assert.Equal({"Recursos", "Registro de Pessoal"}, modulos)
         Assert.Equal({"Recursos", "Registro de Pessoal", "Funcionários"}, recursos)
-        Assert.Equal("Funcionários 1010", privilegios)
+        Assert.Equal("Funcionários 0110", privilegios)
         Assert.Contains("SelectionFormula={SIS_RECURSO_SISTEMA.NroModulo} IN [4]", impresso)
         Assert.Empty(mMsgs)
     End Sub
