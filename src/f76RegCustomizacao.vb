@@ -344,6 +344,7 @@ L6:
         Me.chkPriv(0).Value = 1
         Me.chkPriv(1).Value = 0
         Me.chkPriv(2).Value = 0
+        Me.chkPriv(3).Value = 0
         '
         lfLoading = False
         '-----------------------------------------
