@@ -5,7 +5,7 @@ Partial Friend Class f76SenhaSysAdmin
     Private fValidada As Boolean
 
     Private Sub cmdConecta_Click() Handles cmdConecta.Click
-        On Error Resume Next
+        On Error GoTo L1
 
         Dim vID As String = ""
         Dim vResp As Short
@@ -28,6 +28,11 @@ Partial Friend Class f76SenhaSysAdmin
             Me.fValidada = False
             Me.txPwdNova.SetFocus()
         End If
+
+        Exit Sub
+
+L1:
+        vResp = oErr.CR_ExibeErros(Err.Number, Err.Description, vbCritical, "Operação", 0)
 
     End Sub
     Private Sub CRTBAR1_Clicado(ByVal button As VBLibrary.VB6Button) Handles CRTBAR1.Clicado
@@ -89,7 +94,7 @@ Partial Friend Class f76SenhaSysAdmin
                     fValidada = True
                     Exit Sub
                 Else
-                    If Trim(txPwdNova.Text) <> sSenhaNova Then
+                    If txPwdNova.Text <> sSenhaNova Then
                         vResp = oErr.CR_ExibeErros(1042, "", vbCritical, "Critica", 1)
                         fValidada = False
                         txPwdNova.Text = ""
