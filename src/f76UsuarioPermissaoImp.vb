@@ -34,9 +34,11 @@ Friend Class f76UsuarioPermissaoImp
 			Else
 				Report1.SelectionFormula = "{SIS_USUARIO.SITUACAO} = 0"
 			End If
+		Else
+			Report1.SelectionFormula = ""
 		End If
 		
-		' The logged-in listing uses its own report file and sets no selection formula here.
+		' The logged-in listing uses its own report file and runs with an empty selection formula.
 		If optOpc(2).Value Then
 			Report1.ReportFileName = CR77Lib.CR_f76MontaNomeExterno("rguslg", False, 0)
 		Else

@@ -248,7 +248,7 @@ Public Class UsuariosTests
             Opcao(5, logados)
         End Try
         Assert.Equal({"rgperm SelectionFormula={SIS_USUARIO.SITUACAO} = 0", "rgperm SelectionFormula=", "rgperm SelectionFormula={SIS_USUARIO.Codigo} = 'TU1'",
-                      "rguslg SelectionFormula={SIS_USUARIO.Codigo} = 'TU1'"}, pedidos)
+                      "rguslg SelectionFormula="}, pedidos)
     End Sub
 
 End Class
