@@ -94,9 +94,8 @@ Partial Friend Class f76Usuarios
         List2.Clear()
         cmdPerfilInclui.Enabled = False 'Apenas limpa, por segurança, processos de manutenção nos perfis
         cmdPerfilExclui.Enabled = False 'são controlados apenas pelo processo Usuários e Perfis
-        lfLoading = False
-
         chkAdmAtu.Value = VBLibrary.VBRUN.CheckBoxConstants.vbUnchecked
+        lfLoading = False
 	End Sub
 	
 	Private Sub chkInativo_Click() Handles chkInativo.Click
@@ -227,7 +226,7 @@ Partial Friend Class f76Usuarios
                         sSql = sSql & " (Desabilitado = 0 OR Desabilitado is Null) AND "
                     End If
                     If opTpUsuario(0).Value = True Then
-                        sSql = sSql & " TipoPerfil = 0 OR TipoPerfil is Null"
+                        sSql = sSql & " (TipoPerfil = 0 OR TipoPerfil is Null)"
                     Else
                         sSql = sSql & " TipoPerfil = 1"
                     End If
