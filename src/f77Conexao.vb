@@ -620,6 +620,7 @@ Prox_Lin:      Next vPPos
 
 Sai_LoadDSNs:
 
+        If Not reg Is Nothing Then reg.Close()
         If vPPtr > 0 Then
             cbDSN.ListIndex = vPPtr
         Else
@@ -658,6 +659,7 @@ L1:
         ' The ODBC administrator is started without waiting for it to exit. The DSN list is
         ' refreshed on the next focus of cbDSN.
         ProcEdit.Start()
+        ProcEdit.Dispose()
 
         ' Ativa a carga de DSNs
         lfDSNAlterado = True
