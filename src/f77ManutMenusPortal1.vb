@@ -97,6 +97,7 @@ linkerr:
                             " WHERE wmcCodEmp = '" & Replace(oMenu.CodEmpresa, "'", "''") & "'" & _
                             " AND wmcCodMenu = " & oMenu.Codigo
                 End If
+                rs.Close()
                 HSIS.BDConexao.Execute(sSQL, , -1)
             End If
         Next
@@ -247,7 +248,7 @@ linkerr:
             Resume Next
         End If
         Me.MousePointer = VBRUN.MousePointerConstants.vbDefault
-        Resume
+        Exit Sub
 
     End Sub
 
@@ -546,7 +547,7 @@ linkerr:
                 If Index = 0 Then
 
                     '0 somente em pais tipicos. o pai do filho é [1]00
-                    If menuSelecionadoCod.Length > 2 And menuSelecionadoCod.EndsWith("0") Then
+                    If menuSelecionadoCod.Length > 2 And menuSelecionadoCod.EndsWith("0") And (CInt(menuSelecionadoCod) < 1000 OrElse CInt(menuSelecionadoCod) Mod 1000 = 0) Then
                         FLAG_ADMIN_FG = True
                         Continue For
                     Else
@@ -555,14 +556,15 @@ linkerr:
 
                 Else
                     ' É CHILD?
-                    If menuSelecionadoCod.Length > 2 And menuSelecionadoCod.EndsWith("0") OrElse menuSelecionadoCod.Length <= 2 Then
+                    If menuSelecionadoCod.Length > 2 And menuSelecionadoCod.EndsWith("0") And (CInt(menuSelecionadoCod) < 1000 OrElse CInt(menuSelecionadoCod) Mod 1000 = 0) OrElse menuSelecionadoCod.Length <= 2 Then
                         ' NAO é . Nesta versão só tem um nível de pai e filho - Abaixo
                     Else
 
-                        ' The parent code is the child's code with its last two digits replaced by
-                        ' "00", e.g. "1203" gives "1200". That parent gets the same option unless
+                        ' The parent code is the child's tree parent: its code rounded down to a
+                        ' multiple of 10 below 1000, or of 1000 from there up, e.g. "1203" gives
+                        ' "1000". That parent gets the same option unless
                         ' CR77Lib.IsDBNullToDouble returns True for its current type.
-                        possivelPai = menuSelecionadoCod.Substring(0, menuSelecionadoCod.Length - 2) & "00"
+                        possivelPai = CStr(If(CInt(menuSelecionadoCod) < 1000, (CInt(menuSelecionadoCod) \ 10) * 10, (CInt(menuSelecionadoCod) \ 1000) * 1000))
 
                         For j As Integer = 0 To UBound(vMenus)
                             If vMenus(j).Codigo = possivelPai Then ' Só afeta se o filho não tiver nada
@@ -589,7 +591,7 @@ linkerr:
             ' Runs only on passes after the zeroed entry; codes come in ascending order, so these
             ' are the codes that follow it.
             If FLAG_ADMIN_FG Then
-                If vMenus(i).Codigo.EndsWith("0") Then
+                If vMenus(i).Codigo.EndsWith("0") And (CInt(vMenus(i).Codigo) < 1000 OrElse CInt(vMenus(i).Codigo) Mod 1000 = 0) Then
                     ' arruma se colocou últimos admin
 
                     FLAG_ADMIN_FG = False

@@ -80,10 +80,10 @@ Public Class CadastrosTests
                    End Try
                End Sub)
         Assert.Equal("TU1 - Empresa Um", empresa)
-        Assert.Equal("Gestão [Somente Gestor]*,Equipe [Somente Gestor]*,Atalhos [Não configurado],Holerite [Todos]*", pendente)
-        Assert.Equal({"TU1 961 1", "TU1 96000 2", "TU1 96001 2"}, salvo.Select(Function(l) String.Join(" ", l)))
+        Assert.Equal("Gestão [Somente Gestor]*,Equipe [Somente Gestor]*,Atalhos [Todos]*,Holerite [Todos]*", pendente)
+        Assert.Equal({"TU1 960 1", "TU1 961 1", "TU1 96000 2", "TU1 96001 2"}, salvo.Select(Function(l) String.Join(" ", l)))
         Assert.Equal("Gestão [Não configurado],Equipe [Não configurado],Atalhos [Não configurado],Holerite [Não configurado]", outra)
-        Assert.Equal("Gestão [Somente Gestor],Equipe [Somente Gestor],Atalhos [Não configurado],Holerite [Todos]", relida)
+        Assert.Equal("Gestão [Somente Gestor],Equipe [Somente Gestor],Atalhos [Todos],Holerite [Todos]", relida)
     End Sub
 
 End Class
