@@ -382,9 +382,9 @@ Trata_Erro:
             Case optRel(5).Value
 
                 ' The company filter applies only when the emission frame is enabled and
-                ' optEmissao(0) is set. The code is the first three characters of the combo
+                ' optEmissao(1) is set. The code is the first three characters of the combo
                 ' entry, which Form_Load builds as code & " - " & name.
-                If frmOptGer.Enabled And optEmissao(0).Value Then
+                If frmOptGer.Enabled And optEmissao(1).Value Then
                     sFormula = "{EMPRESA.EMPCODEMPRESA} = '" & Strings.Left(cbEmpresas.List(cbEmpresas.ListIndex), 3) & "'"
                 End If
                 If Me.lstPerfis.SelCount > 0 Then
