@@ -77,7 +77,7 @@ Partial Friend Class f77TipoAprovador
                 ' A unit node is added once per run of rows with the same branch and lotação. Rows
                 ' with an empty lotação add no unit node. For branch 3 and lotação "0101", the key
                 ' is "F3@0101" and the tag is "@0101#3", which TWUnidade_NodeClick parses.
-                If .CodLotacao <> "" And sLotacao <> sSuperLotacao & "@" & .CodLotacao Then
+                If .CodLotacao <> "" And sLotacao <> "F" & .NroFilial & "@" & .CodLotacao Then
                     sSuperLotacao = "F" & .NroFilial
                     sLotacao = sSuperLotacao & "@" & .CodLotacao
                     oNode1 = TWUnidade.Nodes.Add(sSuperLotacao, VBLibrary.MSComctlLib.TreeRelationshipConstants.tvwChild, sLotacao, CStr(.CodLotacao & " - " & Trim(.LDenominacao)), 0, 0)
@@ -160,6 +160,7 @@ Trata_Erro:
     ''' </summary>
     Private Sub sLimpaTela()
 
+        Dim fLoadingAnt As Boolean = lfLoading
         lfLoading = True
 
         txCodLotacao.Text = ""
@@ -181,7 +182,7 @@ Trata_Erro:
         CRTBAR1.CR_SetBotao(CRToolBar80.crEnumTBBotoes.crTBExclui, _
     CRToolBar80.crEnumTBBotaoStatus.crTBReadOnly)
 
-        lfLoading = False
+        lfLoading = fLoadingAnt
 
     End Sub
 
@@ -382,13 +383,14 @@ Trata_Erro:
 
                 ' An existing record is read again from the database; an unsaved inclusion is
                 ' simply discarded.
+                sSetBotoesEdit(False)
+
                 If lfModoEdicao <> 1 Then
                     sMostraTela()
                 Else
                     sLimpaTela()
                 End If
 
-                sSetBotoesEdit(False)
                 lfModoEdicao = 0
                 txfilial.Visible = True
 
