@@ -108,6 +108,7 @@ L_ErrorHandler:
 		sSQL = "SELECT * FROM PARAMETRO_INSTALACAO "
 		sSQL = sSQL & " ORDER BY parInsNroSequencial"
 		
+		If Not mvarDset Is Nothing AndAlso mvarDset.State = ObjectStateEnum.adStateOpen Then mvarDset.Close()
 		mvarDset = CR77LibLogin.HSIS.BDConexao.Execute(sSQL)
 		If mvarDset.EOF Then
 			mvarRetorno = 1
@@ -115,7 +116,7 @@ L_ErrorHandler:
 		Else
 			mvarParNroSeq = mvarDset.Fields("parInsNroSequencial").Value
 			mvarNomeParam = "" & mvarDset.Fields("parInsNomeParametro").Value
-			mvarParConteudo = Trim(mvarDset.Fields("parInsConteudoParam").Value)
+			mvarParConteudo = Trim("" & mvarDset.Fields("parInsConteudoParam").Value)
 		End If
 		
 		mvarRetorno = 0
@@ -146,7 +147,7 @@ L_ErrorHandler:
 		
 		Exit Sub
 L_ErrorHandler: 
-		mvarRetorno = -1
+		mvarRetorno = 2
 	End Sub
 	
 	
@@ -161,6 +162,7 @@ L_ErrorHandler:
 	Private Sub Class_Terminate_VB6()
 		On Error Resume Next
 		'Destroi dset (recordset) para a classe
+		If Not mvarDset Is Nothing AndAlso mvarDset.State = ObjectStateEnum.adStateOpen Then mvarDset.Close()
 		mvarDset = Nothing
 		
 	End Sub

@@ -178,6 +178,7 @@ Namespace ADODB
         Private ReadOnly mRows As New List(Of Object())
         Private mPos As Integer
         Private mFields As Fields
+        Private mOpen As Boolean
 
         Friend Sub Load(reader As NpgsqlDataReader)
             Do
@@ -195,6 +196,7 @@ Namespace ADODB
                 End While
             Loop While reader.NextResult()
             mFields = New Fields(Me)
+            mOpen = True
         End Sub
 
         ''' <summary>Integral numbers come back as integral .NET types, since callers splice them into SQL.</summary>
@@ -227,7 +229,14 @@ Namespace ADODB
         Public Sub Close()
             mRows.Clear()
             mPos = 0
+            mOpen = False
         End Sub
+
+        Public ReadOnly Property State As Integer
+            Get
+                Return If(mOpen, ObjectStateEnum.adStateOpen, ObjectStateEnum.adStateClosed)
+            End Get
+        End Property
 
         Friend ReadOnly Property Names As List(Of String)
             Get
