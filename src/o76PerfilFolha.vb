@@ -35,12 +35,14 @@ Friend Class o76PerfilFolha
 		'--> checa se o objeto de conexao esta ativado
 		If mCnx Is Nothing Then
 			Call CR77Lib.oErr.CR_ExibeErros(1002, "", 16, "Perfil: BuscaVincFolha", 1)
+			mRetorno = 2
 			Exit Sub
 		End If
 		
 		'--> Checa se o Tipo de banco foi atribuido
 		If mTipoBanco = -1 Then
 			Call CR77Lib.oErr.CR_ExibeErros(1020, "", 16, "Perfil: BuscaVincFolha", 1)
+			mRetorno = 2
 			Exit Sub
 		End If
 		
@@ -56,6 +58,7 @@ Friend Class o76PerfilFolha
 				mDset = mCnx.Execute(.CR_SQLGerado)
 			Else
 				Call CR77Lib.oErr.CR_ExibeErros(1019, .CR_MsgErro & vbCrLf & .CR_SQLGerado, 16, "Perfil: BuscaVincFolha", 0)
+				mRetorno = 2
 				Exit Sub
 			End If
 		End With
@@ -227,7 +230,8 @@ L_oErro:
 		'--> criar dataset
 		mDset = New ADODB.Recordset
 		
-		sSQL = "SELECT * FROM SIS_PERFIL_FOLHA"
+		sSQL = "SELECT PF.CodPerfil, F.* FROM SIS_PERFIL_FOLHA PF"
+		sSQL = sSQL & " INNER JOIN TIPOFOLHA F ON (F.tflCodFolha=PF.CodFolha)"
 		sSQL = sSQL & " WHERE "
 		sSQL = sSQL & " CodPerfil =$[" & mCodPerfil & "]"
 		sSQL = sSQL & " AND CodFolha =$[" & mCodFolha & "]"
@@ -313,7 +317,7 @@ L_oErro:
 		End If
 		
 		mBuscaChave = True
-		BuscaChave = True
+		BuscaChave = mChaveExiste
 		
 LeveErro: 
 		voDSET = Nothing
@@ -375,6 +379,8 @@ L_Save_Exec:
 			sSQL = sSQL & "$[" & mCodFolha & "])"
 		Else
 			sSQL = "UPDATE SIS_PERFIL_FOLHA SET "
+			sSQL = sSQL & " CodPerfil =$[" & mCodPerfil & "],"
+			sSQL = sSQL & " CodFolha =$[" & mCodFolha & "]"
 			sSQL = sSQL & " WHERE "
 			sSQL = sSQL & " CodPerfil =$[" & mCodPerfil & "]"
 			sSQL = sSQL & " AND CodFolha =$[" & mCodFolha & "]"
@@ -386,6 +392,7 @@ L_Save_Exec:
 				mCnx.Execute(.CR_SQLGerado)
 			Else
 				Call CR77Lib.oErr.CR_ExibeErros(1019, .CR_MsgErro & vbCrLf & .CR_SQLGerado, 16, "Método: Salva", 0)
+				mRetorno = 2
 				Exit Sub
 			End If
 		End With
