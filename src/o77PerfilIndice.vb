@@ -317,6 +317,7 @@ Salva_Monta:
 			Call mCnx.Execute(CR77Lib.oSQL.CR_SQLGerado)
 		Else
 			lRetorno = CR77Lib.oErr.CR_ExibeErros(1019, CR77Lib.oSQL.CR_MsgErro & vbNewLine & CR77Lib.oSQL.CR_SQLGerado, 16, "Método: Salva", 0)
+			mRetorno = 2
 			Exit Sub
 		End If
 		mRetorno = 0
