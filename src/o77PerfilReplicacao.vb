@@ -83,7 +83,7 @@ Friend Class o77PerfilReplicacao
             strSQL = "INSERT INTO SIS_PERFIL VALUES("
 
             '  Codigo
-            strSQL = strSQL & "'" & Aspas(pCodPerfilDest)
+            strSQL = strSQL & "'" & Aspas(UCase(pCodPerfilDest))
 
             '  Denominacao
             strSQL = strSQL & "','" & Aspas(Left$(pDenPerfilDest, 70))
@@ -130,6 +130,7 @@ Friend Class o77PerfilReplicacao
             mCnx.Execute(strSQL)
 
         End If
+        mDset.Close()
 
         '========================================================
         '               Replica Empresa (SIS_PERFIL_EMPRESA)
@@ -189,6 +190,7 @@ Friend Class o77PerfilReplicacao
             Loop
 
         End If
+        mDset.Close()
 
         '========================================================
         '               Replica Recursos (SIS_PERFIL_RECURSO)
@@ -220,6 +222,7 @@ Friend Class o77PerfilReplicacao
 
             Loop
         End If
+        mDset.Close()
 
         '========================================================
         '               Replica Tipo de Pessoa (SIS_PERFIL_TIPOPESSOA)
@@ -250,6 +253,7 @@ Friend Class o77PerfilReplicacao
             Loop
 
         End If
+        mDset.Close()
 
         '========================================================
         '               Replica Restrição Horaria (SIS_PERFIL_RESTRICAO)
@@ -270,7 +274,7 @@ Friend Class o77PerfilReplicacao
                 strSQL = strSQL & "FimRestricao)"
 
                 strSQL = strSQL & " VALUES ('"
-                strSQL = strSQL & Aspas(pCodPerfilDest) & "',"
+                strSQL = strSQL & Aspas(UCase(pCodPerfilDest)) & "',"
                 strSQL = strSQL & mDset.Fields("DiaSemana").Value & ","
                 ' Aspas turns a NULL into an empty string, so a NULL InicioRestricao is written as
                 ' ''. FimRestricao below keeps its NULL.
@@ -293,6 +297,7 @@ Friend Class o77PerfilReplicacao
 
             Loop
         End If
+        mDset.Close()
 
         '========================================================
         '               Replica Aplic. Personalizadas (SIS_PERFIL_CUSTOM)
@@ -311,7 +316,7 @@ Friend Class o77PerfilReplicacao
                 strSQL = strSQL & "Privilegio)"
 
                 strSQL = strSQL & " VALUES ('"
-                strSQL = strSQL & Aspas(pCodPerfilDest) & "',"
+                strSQL = strSQL & Aspas(UCase(pCodPerfilDest)) & "',"
                 strSQL = strSQL & mDset.Fields("NroModulo").Value & ","
                 strSQL = strSQL & "'" & Aspas(mDset.Fields("CodRecurso").Value) & "',"
 
@@ -332,6 +337,7 @@ Friend Class o77PerfilReplicacao
 
             Loop
         End If
+        mDset.Close()
 
         '========================================================
         '               Replica Folhas (SIS_PERFIL_FOLHA)
@@ -362,6 +368,7 @@ Friend Class o77PerfilReplicacao
             Loop
 
         End If
+        mDset.Close()
 
         Exit Sub
 ' Shows the error with its ADO number and text, then sets mRetorno to 2. No row written before the
