@@ -225,6 +225,9 @@ xERR:
 		
 		mBuscaChave = True
 saia: 
+		If Not mDset Is Nothing Then
+			If mDset.State = ObjectStateEnum.adStateOpen Then mDset.Close()
+		End If
 		mDset = Nothing
 		
 		Exit Function
@@ -298,6 +301,7 @@ grava:
 				mCnx.Execute(.CR_SQLGerado, , -1)
 			Else
 				Call oERR.CR_ExibeErros(1019, .CR_MsgErro & vbNewLine & .CR_SQLGerado, 16, "Método: Salva")
+				mRetorno = 2
 				Exit Sub
 			End If
 		End With
