@@ -156,6 +156,7 @@ Trata_Erro:
         ' Logs on with the stored connection before any report is set up, so the logon holds
         ' for every report run by option 0.
         Me.Report1.LogOnServer(CR_oRegConexao.FonteDados, CR_oRegConexao.UserID, CR_oRegConexao.UserPWD)
+        Me.Report1.SelectionFormula = ""
 
         Select Case True
             Case optRel(0).Value

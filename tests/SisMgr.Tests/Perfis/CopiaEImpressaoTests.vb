@@ -92,6 +92,7 @@ Public Class CopiaEImpressaoTests
                       "rgpedp.txt", "rgpeep.txt", "rgpefp.txt", "rgpein.txt", "rgpere.txt", "rgpevi.txt"}, IO.Directory.GetFiles(Pasta).Select(Function(a) IO.Path.GetFileName(a)).OrderBy(Function(a) a, StringComparer.Ordinal))
         Assert.Contains("SelectionFormula={SIS_PERFIL.Codigo} IN ['PF1','PF2','']", IO.File.ReadAllLines(Pasta & "RPerfilDescricao.txt"))
         Assert.Contains("SelectionFormula={SIS_USUARIO_PERFIL.CODPERFIL} IN ['PF1','PF2',''] ", IO.File.ReadAllLines(Pasta & "RPerfilEmpresas.txt"))
+        Assert.Contains("SelectionFormula=", IO.File.ReadAllLines(Pasta & "RPerfilIndice.txt"))
         Assert.Equal({"1|P81 - Alfa PF|PF1|Perfil um|0|1|-1", "1|P82 - Beta PF|PF1|Perfil um|1|1|-1", "2|3 - Cargos|PF1|Perfil um|1|1|-1",
                       "3|PFE - Empregado|PF1|Perfil um|1|1|-1", "3|PFT - Terceiro|PF1|Perfil um|0|1|-1",
                       "4|3 - Cargos-R0300|PF1|Perfil um|-1|-1|-1", "4|3 - Tabela de Cargos-R0301|PF1|Perfil um|1|0|-1", "4|3 - Faixas-R0302|PF1|Perfil um|0|0|-1"},
