@@ -320,6 +320,7 @@ L_oErro:
 		BuscaChave = mChaveExiste
 		
 LeveErro: 
+		If Not voDSET Is Nothing Then voDSET.Close()
 		voDSET = Nothing
 		Exit Function
 		

@@ -205,6 +205,7 @@ MontaSet_Error:
 		
         mBuscaChave = True
 BuscaChave_Exit:
+        If Not rds Is Nothing Then rds.Close()
         rds = Nothing
         Exit Function
 
