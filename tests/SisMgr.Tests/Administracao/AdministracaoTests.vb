@@ -80,7 +80,7 @@ Partial Public Class AdministracaoTests
         Return Db.Linhas("SELECT Operacao FROM SIS_AUDITORIA WHERE CodUsuario = ? ORDER BY DataHora", pUsuario).Select(Function(l) CStr(l(0))).ToArray()
     End Function
 
-    ''' <summary>J04: Arquivo › Altera a Senha, shown to a user in control mode, changes the user's own password.</summary>
+    ''' <summary>Arquivo › Altera a Senha, shown to a user in control mode, changes the user's own password.</summary>
     <Fact>
     Public Sub AlteraASenha_OperadorTrocaAPropriaSenha()
         Apoio.Opcao(3, "1")
@@ -100,7 +100,7 @@ Partial Public Class AdministracaoTests
     End Sub
 
     ''' <summary>
-    ''' J05: in a restricted hour the timer locks every menu and asks for the password again; the
+    ''' In a restricted hour the timer locks every menu and asks for the password again; the
     ''' user's login unlocks.
     ''' </summary>
     <Fact>
@@ -125,7 +125,7 @@ Partial Public Class AdministracaoTests
         Assert.Equal({"Login " & CR77Lib.CR_vModulo(9).Nome, "Módulo bloqueado por entrada em horário restrito", "Módulo desbloqueado"}, Ui.Run(Function() Auditoria("TA1")))
     End Sub
 
-    ''' <summary>J05: with the hour restriction on, outside a restricted period and with no idle limit, the timer doesn't lock.</summary>
+    ''' <summary>With the hour restriction on, outside a restricted period and with no idle limit, the timer doesn't lock.</summary>
     <Fact>
     Public Sub Bloqueio_ForaDoHorarioRestritoSemLimiteDeInatividadeNaoBloqueia()
         Apoio.Opcao(10, "1")
@@ -135,7 +135,7 @@ Partial Public Class AdministracaoTests
         Assert.Equal({"Login " & CR77Lib.CR_vModulo(9).Nome}, Ui.Run(Function() Auditoria("TA1")))
     End Sub
 
-    ''' <summary>J08: Ajuda › Procurar ajuda and "Grava a tela" say that their outside program can't be started.</summary>
+    ''' <summary>Ajuda › Procurar ajuda and "Grava a tela" say that their outside program can't be started.</summary>
     <Fact>
     Public Sub AjudaEGravaTela_DizemQueOProgramaNaoPodeSerIniciado()
         Apoio.Opcao(3, "1")
@@ -151,7 +151,7 @@ Partial Public Class AdministracaoTests
         Assert.StartsWith("Não foi possível iniciar o gravador de tela ", msgs(1))
     End Sub
 
-    ''' <summary>J09: menu Opções saves the options dialog and the program reloads them.</summary>
+    ''' <summary>Menu Opções saves the options dialog and the program reloads them.</summary>
     <Fact>
     Public Sub Opcoes_SalvaERecarrega()
         Entra("SYSADMIN", "sysadmin")
@@ -176,7 +176,7 @@ Partial Public Class AdministracaoTests
         End Using
     End Function
 
-    ''' <summary>J10: with Bin\SisMgr80.cnx, Customização › Registro asks for its password: a wrong one is refused, the right one opens the screen.</summary>
+    ''' <summary>With Bin\SisMgr80.cnx, Customização › Registro asks for its password: a wrong one is refused, the right one opens the screen.</summary>
     <Fact>
     Public Sub SenhaSecundaria_RecusaAErradaELiberaACerta()
         IO.Directory.CreateDirectory(IO.Path.Combine(SessaoProgramaTests.Pasta, "Bin"))

@@ -7,7 +7,7 @@ Imports Xunit
 Partial Public Class AdministracaoTests
 
     ''' <summary>
-    ''' J35: Configuração do Sistema refuses to save without the application folder (message 17);
+    ''' Configuração do Sistema refuses to save without the application folder (message 17);
     ''' saved, the settings are read back on the next opening, also once the registry has flushed.
     ''' </summary>
     <Fact>
@@ -47,7 +47,7 @@ Partial Public Class AdministracaoTests
     End Sub
 
     ''' <summary>
-    ''' J36: Relação de Conexões (from Configuração do Sistema) edits one record and deletes another;
+    ''' Relação de Conexões (from Configuração do Sistema) edits one record and deletes another;
     ''' Sai writes the file again.
     ''' </summary>
     <Fact>
@@ -89,7 +89,7 @@ Partial Public Class AdministracaoTests
     End Sub
 
     ''' <summary>
-    ''' J37: the licence stored shows as invalid; a .LIC file fills the fields and the optional
+    ''' The licence stored shows as invalid; a .LIC file fills the fields and the optional
     ''' modules' keys; saving it is refused ("Licença de Uso incorreta!"); a module's key is edited
     ''' (a non-numeric one refused).
     ''' </summary>
@@ -129,7 +129,7 @@ Partial Public Class AdministracaoTests
     End Sub
 
     ''' <summary>
-    ''' J37: Licenças Adicionais reads the *_CA_*.LIC files of the folder chosen; Salva writes the
+    ''' Licenças Adicionais reads the *_CA_*.LIC files of the folder chosen; Salva writes the
     ''' key of a ticked row whose company exists.
     ''' </summary>
     <Fact>
@@ -175,7 +175,7 @@ Partial Public Class AdministracaoTests
     End Sub
 
     ''' <summary>
-    ''' J38: Filial numbering with Global control is refused (message 731); edited, the parameters
+    ''' Filial numbering with Global control is refused (message 731); edited, the parameters
     ''' are generated once and shown from the table afterwards.
     ''' </summary>
     <Fact>
@@ -215,7 +215,7 @@ Partial Public Class AdministracaoTests
     End Sub
 
     ''' <summary>
-    ''' J40: Senha do Administrador refuses a wrong current password, a password shorter than the
+    ''' Senha do Administrador refuses a wrong current password, a password shorter than the
     ''' options' minimum and a retype that differs; then changes SYSADMIN's password.
     ''' </summary>
     <Fact>

@@ -1,7 +1,7 @@
 Imports SisMgr
 Imports Xunit
 
-''' <summary>The profile screen itself: list and search, show, include and edit, the supervisor and type rules (J11–J14).</summary>
+''' <summary>The profile screen itself: list and search, show, include and edit, the supervisor and type rules.</summary>
 Public Class CadastroTests
     Inherits BasePerfis
 

@@ -1,7 +1,7 @@
 Imports SisMgr
 Imports Xunit
 
-''' <summary>Duplicate and replicate profiles, print and export their reports, the index text (J23–J26).</summary>
+''' <summary>Duplicate and replicate profiles, print and export their reports, the index text.</summary>
 Public Class CopiaEImpressaoTests
     Inherits BasePerfis
 

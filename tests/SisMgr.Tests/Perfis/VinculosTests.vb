@@ -4,8 +4,7 @@ Imports Xunit
 
 ''' <summary>
 ''' The dialogs the profile screen opens on the profile in edit (PF1): companies, branches (and the
-''' CST0049 variant), lotações, modules, resources, person types, payroll types, hour restrictions
-''' (J15–J22).
+''' CST0049 variant), lotações, modules, resources, person types, payroll types, hour restrictions.
 ''' </summary>
 Public Class VinculosTests
     Inherits BasePerfis

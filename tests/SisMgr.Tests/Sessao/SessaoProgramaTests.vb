@@ -104,7 +104,7 @@ Public Class SessaoProgramaTests
     End Function
 
     ''' <summary>
-    ''' J01: with no configuration only Configurações › Configuração do Sistema is usable and no login
+    ''' With no configuration only Configurações › Configuração do Sistema is usable and no login
     ''' is offered; there the application folder is saved and, with a default connection record, the
     ''' next start opens the connection and asks for the login.
     ''' </summary>
@@ -130,7 +130,7 @@ Public Class SessaoProgramaTests
     End Sub
 
     ''' <summary>
-    ''' J02: a wrong password is refused and asked again; SYSADMIN then gets every menu and the
+    ''' A wrong password is refused and asked again; SYSADMIN then gets every menu and the
     ''' toolbar, the status bar shows data source, user and level, and "Login …" is audited.
     ''' </summary>
     <Fact>
@@ -151,7 +151,7 @@ Public Class SessaoProgramaTests
         Assert.Equal({"Login " & CR77Lib.CR_vModulo(9).Nome}, Auditoria())
     End Sub
 
-    ''' <summary>J03: logout is refused (message 727) while another window is open; then menus go off and "Logout …" is audited.</summary>
+    ''' <summary>Logout is refused (message 727) while another window is open; then menus go off and "Logout …" is audited.</summary>
     <Fact>
     Public Sub LogoutRecusadoComJanelaAbertaDepoisDesligaOsMenus()
         Configura()
@@ -172,7 +172,7 @@ Public Class SessaoProgramaTests
     End Sub
 
     ''' <summary>
-    ''' J06: Sair warns of changed privileges and asks as configured; "No" keeps the program, "Yes"
+    ''' Sair warns of changed privileges and asks as configured; "No" keeps the program, "Yes"
     ''' closes it and removes the station entry.
     ''' </summary>
     <Fact>
@@ -196,7 +196,7 @@ Public Class SessaoProgramaTests
         Assert.Equal({"Privilégios", "Confirma", "Privilégios", "Confirma"}, textos)
     End Sub
 
-    ''' <summary>J07: Ajuda › Sobre shows the session in use.</summary>
+    ''' <summary>Ajuda › Sobre shows the session in use.</summary>
     <Fact>
     Public Sub SobreMostraASessao()
         Configura()
