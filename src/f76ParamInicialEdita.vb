@@ -24,7 +24,6 @@ Friend Class f76ParamInicialEdita
 		Me.Left = (VisualBasic6_Support.Screen6.Width - Me.Width) / 2
 		
 		CRTBAR1.CR_SetBarra("00001")
-        ''INCQUALY-3784 - Inclusão de labels no fonte desta tela conforme solicitado no chamado.
         opAbrang(0).Enabled = True
         opAbrang(1).Enabled = True
         opAbrang(2).Enabled = True
@@ -116,7 +115,6 @@ Friend Class f76ParamInicialEdita
                     End If
                 End If
             Case 11
-                'INCQUALY-3784 - Inclusão de labels no fonte desta tela conforme solicitado no chamado.
                 opAbrang(0).Caption = "Empresa"
                 opAbrang(1).Caption = "Filial"
                 opAbrang(2).Visible = True
@@ -177,7 +175,6 @@ Friend Class f76ParamInicialEdita
                     P_insContParam = "Empresa"
                 End If
             Case 11
-                'INCQUALY-3784 - Inclusão de labels no fonte desta tela conforme solicitado no chamado.
                 If opAbrang(0).Value = True Then
                     P_insContParam = "Empresa"
                 ElseIf opAbrang(1).Value = True Then

@@ -128,7 +128,6 @@ Trata_Erro:
                 bExibe = False
             End If
 
-            'In TKT-7027
             If G_GEN.G_UsuarioControle = 0 Then 'Se é usuário final (IDA ou IDS), exibe somente
                 ' For an end user, modules 9 and 21 are never listed.
                 If iNroModulo = 9 Or iNroModulo = 21 Then
@@ -147,7 +146,6 @@ Trata_Erro:
                     End If
                 End If
             End If
-            'In TKT-7027
 
             If bExibe Then
                 iLinhaGrid += 1
