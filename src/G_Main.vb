@@ -202,14 +202,14 @@ Module G_Main
 		
 		Dim llcUltimoAcesso As String = ""
 		Dim llcHoraAcesso As String = ""
-		Dim llcLogonBaseErrada As String = ""
+		Dim llcEstacao As String = ""
 		Dim llcNumTentativasInvalidas As String = ""
 		
 		Dim llcUsuario As String
 		Dim llcMsgAcesso As String = ""
 		Dim llcRetorno As Boolean
 		Dim llcRetFAD As Short
-		Dim lcHoraLogin As String = ""
+		Dim lcValorOpcao As String = ""
 		
 		Screen6.MousePointer = VBRUN.MousePointerConstants.vbHourglass
 		' Everything is disabled before the login dialog, so a failed login leaves only Login and
@@ -389,11 +389,11 @@ Module G_Main
 		End If
 		
 		If G_RegistroUltimoAcesso = 1 Then
-			llcRetFAD = oModObj.CR_f77BuscaUltimoAcesso(HSIS.UsrNome, llcUltimoAcesso, llcHoraAcesso, llcLogonBaseErrada, llcNumTentativasInvalidas)
+			llcRetFAD = oModObj.CR_f77BuscaUltimoAcesso(HSIS.UsrNome, llcUltimoAcesso, llcHoraAcesso, llcEstacao, llcNumTentativasInvalidas)
 			
 			' The notice appears only when a last access date was returned.
 			If Trim(llcUltimoAcesso) <> "" Then
-				llcMsgAcesso = "Data: " & llcUltimoAcesso & "   Hora :" & llcHoraAcesso & "   Estação: " & llcLogonBaseErrada & "   Tentativas Inválidas: " & llcNumTentativasInvalidas
+				llcMsgAcesso = "Data: " & llcUltimoAcesso & "   Hora :" & llcHoraAcesso & "   Estação: " & llcEstacao & "   Tentativas Inválidas: " & llcNumTentativasInvalidas
 				
 				Call VB6Methods.MsgBox6(llcMsgAcesso, MsgBoxStyle.Information, "Último Acesso ao Humanus")
 			End If
@@ -401,19 +401,19 @@ Module G_Main
 		
 		' define prazo de inatividade do login no sistema
 		I_TempoMaxInatividade = 0
-		llcRetorno = oFAD.CR_fGetOpcaoModulo(9, 6, lcHoraLogin)
+		llcRetorno = oFAD.CR_fGetOpcaoModulo(9, 6, lcValorOpcao)
 		
-        If Trim(lcHoraLogin) <> "" Then
-            If VB6Methods.IsNumeric6(Trim(lcHoraLogin)) Then
-                I_TempoMaxInatividade = Val(Trim(lcHoraLogin))
+        If Trim(lcValorOpcao) <> "" Then
+            If VB6Methods.IsNumeric6(Trim(lcValorOpcao)) Then
+                I_TempoMaxInatividade = Val(Trim(lcValorOpcao))
             End If
         End If
 
         ' define restricao de horario do login no sistema
-        llcRetorno = oFAD.CR_fGetOpcaoModulo(9, 10, lcHoraLogin)
+        llcRetorno = oFAD.CR_fGetOpcaoModulo(9, 10, lcValorOpcao)
         ' Only the exact text "1", after trimming, turns the time restriction on. Any other value
         ' turns it off.
-        If Trim(lcHoraLogin) = "1" Then
+        If Trim(lcValorOpcao) = "1" Then
             I_RestricaoHorario = 1
         Else
             I_RestricaoHorario = 0

@@ -33,13 +33,13 @@ L0:
         Me.MousePointer = VBRUN.MousePointerConstants.vbDefault
         Exit Sub
 L1:
-        Dim lErrNumber As Short = oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Operação", 0)
+        Dim lResp As Short = oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Operação", 0)
         Resume L0
 	End Sub
 	
     Private Sub Form_Load() Handles MyBase.Load
 
-        Dim lErrNumber As Short
+        Dim lResp As Short
         Dim iNroLinha As Short
 
         setaHelpContextID(Me)
@@ -119,7 +119,7 @@ L0:
 
         Exit Sub
 L1:
-        lErrNumber = oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Exibição da Tela", 0)
+        lResp = oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Exibição da Tela", 0)
         Resume L0
 
     End Sub

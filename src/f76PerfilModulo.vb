@@ -84,7 +84,7 @@ Trata_Erro:
     Private Sub sMostraTela()
         On Error GoTo Trata_Erro
         '
-        Dim iLinha As Short
+        Dim iResp As Short
         '
         Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbHourglass
         '
@@ -183,7 +183,7 @@ Processa_Saida:
         '
         Exit Sub
 Trata_Erro:
-        iLinha = CR77Lib.oErr.CR_ExibeErros(Err.Number, Err.Description, MsgBoxStyle.Critical, "Exibição da Tela", 0)
+        iResp = CR77Lib.oErr.CR_ExibeErros(Err.Number, Err.Description, MsgBoxStyle.Critical, "Exibição da Tela", 0)
         '
         Resume Processa_Saida
     End Sub

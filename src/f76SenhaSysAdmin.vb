@@ -42,9 +42,9 @@ L1:
         Dim vID As String = ""
         Dim vResp As Short
 
-        Dim ErroStr As String = button.Key
+        Dim sKey As String = button.Key
 
-        Select Case ErroStr
+        Select Case sKey
 
             Case "SAI"
 

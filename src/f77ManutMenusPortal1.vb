@@ -533,7 +533,7 @@ linkerr:
         Dim i As Int16
         Dim menuSelecionadoCod As String
 
-        Dim FLAG_ADMIN_FG As Boolean = False 'admin abrange ordenador, ordenador abrange gestor
+        Dim fPropagaAosFilhos As Boolean = False 'a opção 0 de um pai passa aos filhos seguintes
         Dim possivelPai As String
         menuSelecionadoCod = UltNodeSelected
 
@@ -548,7 +548,7 @@ linkerr:
 
                     '0 somente em pais tipicos. o pai do filho é [1]00
                     If menuSelecionadoCod.Length > 2 And menuSelecionadoCod.EndsWith("0") And (CInt(menuSelecionadoCod) < 1000 OrElse CInt(menuSelecionadoCod) Mod 1000 = 0) Then
-                        FLAG_ADMIN_FG = True
+                        fPropagaAosFilhos = True
                         Continue For
                     Else
                         Continue For
@@ -590,11 +590,11 @@ linkerr:
             End If
             ' Runs only on passes after the zeroed entry; codes come in ascending order, so these
             ' are the codes that follow it.
-            If FLAG_ADMIN_FG Then
+            If fPropagaAosFilhos Then
                 If vMenus(i).Codigo.EndsWith("0") And (CInt(vMenus(i).Codigo) < 1000 OrElse CInt(vMenus(i).Codigo) Mod 1000 = 0) Then
                     ' arruma se colocou últimos admin
 
-                    FLAG_ADMIN_FG = False
+                    fPropagaAosFilhos = False
                 Else
                     vMenus(i).TipoExibicaoNova = CType(Index, Integer)
                 End If

@@ -120,7 +120,7 @@ Trata_Erro:
         Dim colPerfis As New Collection
         Dim intIExporta As Short
         Dim sArquivo As String = ""
-        Dim sUsuariosSelecionados As String = ""
+        Dim sPerfisSelecionados As String = ""
 
         Select Case True
             Case optRel(0).Value, optRel(2).Value, optRel(3).Value, optRel(5).Value
@@ -141,13 +141,13 @@ Trata_Erro:
 
         Me.MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbHourglass
 
-        sUsuariosSelecionados = ""
+        sPerfisSelecionados = ""
         ' Each list entry starts with the code padded to 8 characters (see sMostraList), so
         ' the first 8 characters, trimmed, give the code. The result always ends with ";",
         ' e.g. "ADM;RH;".
         For intIExporta = 0 To lstPerfis.ListCount - 1
             If lstPerfis.Selected(intIExporta) Then
-                sUsuariosSelecionados &= Trim(Strings.Left(lstPerfis.List(intIExporta), 8)) & ";"
+                sPerfisSelecionados &= Trim(Strings.Left(lstPerfis.List(intIExporta), 8)) & ";"
             End If
         Next
 
@@ -161,7 +161,7 @@ Trata_Erro:
         Select Case True
             Case optRel(0).Value
                 VB6.DoEvents6()
-                intIExporta = fCarregaInicial(sUsuariosSelecionados)
+                intIExporta = fCarregaInicial(sPerfisSelecionados)
                 ' fCarregaInicial has already shown its own error and reset the cursor, so
                 ' nothing more is printed.
                 If intIExporta = 1 Then Exit Sub
@@ -206,7 +206,7 @@ Trata_Erro:
 
                 ' The resource rows are rebuilt just before the resource report of this
                 ' option.
-                intIExporta = fCarregaRecursos(sUsuariosSelecionados)
+                intIExporta = fCarregaRecursos(sPerfisSelecionados)
                 If intIExporta = 1 Then Exit Sub
 
                 Me.Report1.ReportFileName = CR_f76MontaNomeExterno("rgpere", False, 0)
@@ -243,7 +243,7 @@ Trata_Erro:
 
                     ' Turns "ADM;RH;" into {SIS_PERFIL.Codigo} IN ['ADM','RH',''], because the
                     ' trailing ";" adds an empty code at the end of the list.
-                    sFormula = sFormula & "{SIS_PERFIL.Codigo} IN ['" & Replace(sUsuariosSelecionados, ";", "','") & "']"
+                    sFormula = sFormula & "{SIS_PERFIL.Codigo} IN ['" & Replace(sPerfisSelecionados, ";", "','") & "']"
 
                 End If
 
@@ -332,14 +332,14 @@ Trata_Erro:
 
             Case optRel(2).Value
                 VB6.DoEvents6()
-                intIExporta = fCarregaInicial(sUsuariosSelecionados)
+                intIExporta = fCarregaInicial(sPerfisSelecionados)
                 If intIExporta = 1 Then Exit Sub
 
                 Me.Report1.ReportFileName = CR_f76MontaNomeExterno("rgpevi", False, 0)
                 sArquivo = HSIS.DiretorioTemp & "RPerfilEmpModTipoPessoa.txt"
 
             Case optRel(3).Value
-                intIExporta = fCarregaRecursos(sUsuariosSelecionados)
+                intIExporta = fCarregaRecursos(sPerfisSelecionados)
                 If intIExporta = 1 Then Exit Sub
 
                 Me.Report1.ReportFileName = CR_f76MontaNomeExterno("rgpere", False, 0)
@@ -358,7 +358,7 @@ Trata_Erro:
                         sFormula = sFormula + " AND "
                     End If
 
-                    sFormula = sFormula & "{SIS_PERFIL.Codigo} IN ['" & Replace(sUsuariosSelecionados, ";", "','") & "']"
+                    sFormula = sFormula & "{SIS_PERFIL.Codigo} IN ['" & Replace(sPerfisSelecionados, ";", "','") & "']"
 
                 End If
 
@@ -393,7 +393,7 @@ Trata_Erro:
                         sFormula = sFormula + " AND "
                     End If
 
-                    sFormula = sFormula & "{SIS_USUARIO_PERFIL.CODPERFIL} IN ['" & Replace(sUsuariosSelecionados, ";", "','") & "'] "
+                    sFormula = sFormula & "{SIS_USUARIO_PERFIL.CODPERFIL} IN ['" & Replace(sPerfisSelecionados, ";", "','") & "'] "
                 End If
                 Me.Report1.SelectionFormula = sFormula
                 If Me.chkModeloEP.Value = System.Windows.Forms.CheckState.Unchecked Then
@@ -412,7 +412,7 @@ Trata_Erro:
                         sFormula = sFormula + " AND "
                     End If
 
-                    sFormula = sFormula & "{SIS_PERFIL.Codigo} IN ['" & Replace(sUsuariosSelecionados, ";", "','") & "']"
+                    sFormula = sFormula & "{SIS_PERFIL.Codigo} IN ['" & Replace(sPerfisSelecionados, ";", "','") & "']"
 
                 End If
                 Me.Report1.SelectionFormula = sFormula
@@ -468,7 +468,7 @@ Trata_Erro:
         Dim sInsertNomes As String = ""
         Dim sInsertVinc As String = ""
         Dim intItem As Short
-        Dim fPerfilEmpresaEncontrado As Boolean
+        Dim fVinculoEncontrado As Boolean
         Dim intMaxPerfis As Short
         Dim fFiltraEmpresa As Boolean = False
         Dim sFrom As String = ""
@@ -630,7 +630,7 @@ Trata_Erro:
 
                 sInsertNomes = sInsertNomes & "$[" & CR77Lib.oLib.CR_fCheckTexto(oPerfil.Denominacao) & "],"
 
-                fPerfilEmpresaEncontrado = False
+                fVinculoEncontrado = False
                 ' A profile starts out as linked to every company. boPerfilAdmin drops to
                 ' False as soon as any company-link row with a non-blank code is read, so a
                 ' profile with no company links at all gets 1 in every company row, not 0.
@@ -649,7 +649,7 @@ Trata_Erro:
                     ' code is blank stops it without marking the link.
                     If oPerfil.PerfilCodEmpresa = oEmpresa.CR_CodEmpresa Then
                         If Trim(oPerfil.Codigo) <> "" Then
-                            fPerfilEmpresaEncontrado = True
+                            fVinculoEncontrado = True
                         End If
                         Exit Do
                     End If
@@ -658,7 +658,7 @@ Trata_Erro:
 
                 Loop
 
-                If fPerfilEmpresaEncontrado Or boPerfilAdmin Then
+                If fVinculoEncontrado Or boPerfilAdmin Then
                     ' Cell values: 1 means linked (or the profile has no links of this kind),
                     ' 0 means not linked, and -1 marks the empty padding slots added below.
                     sInsertVinc = sInsertVinc & "%1,"
@@ -838,7 +838,7 @@ Trata_Próxima:
 
                 sInsertNomes = sInsertNomes & "'" & CR77Lib.oLib.CR_fCheckTexto(oPerfil.Denominacao) & "',"
 
-                fPerfilEmpresaEncontrado = False
+                fVinculoEncontrado = False
                 boPerfilAdmin = True
 
                 oPerfil.BuscaVincModulo(oPerfil.Codigo)
@@ -849,7 +849,7 @@ Trata_Próxima:
                     End If
                     If oPerfil.PerfilNroModulo = oRecurso.NroModulo Then
                         If Trim(oPerfil.Codigo) <> "" Then
-                            fPerfilEmpresaEncontrado = True
+                            fVinculoEncontrado = True
                         End If
                         Exit Do
                     End If
@@ -857,7 +857,7 @@ Trata_Próxima:
 
                 Loop
 
-                If fPerfilEmpresaEncontrado Or boPerfilAdmin Then
+                If fVinculoEncontrado Or boPerfilAdmin Then
                     sInsertVinc = sInsertVinc & "1,"
                 Else
                     sInsertVinc = sInsertVinc & "0,"
@@ -991,7 +991,7 @@ Trata_Próxima:
 
                 oPerfil.BuscaVincTipoPessoa(oPerfil.Codigo, "")
 
-                fPerfilEmpresaEncontrado = False
+                fVinculoEncontrado = False
                 boPerfilAdmin = True
 
                 Do While oPerfil.Retorno = 0
@@ -1003,7 +1003,7 @@ Trata_Próxima:
                     ' profile code does not stop the scan; reading goes on to the next link.
                     If oPerfil.PerfilCodTipoPessoa = Me.dset.Fields("tppCodTipoPessoa").Value Then
                         If Trim(oPerfil.Codigo) <> "" Then
-                            fPerfilEmpresaEncontrado = True
+                            fVinculoEncontrado = True
                             Exit Do
                         End If
                     End If
@@ -1011,7 +1011,7 @@ Trata_Próxima:
 
                 Loop
 
-                If fPerfilEmpresaEncontrado Or boPerfilAdmin Then
+                If fVinculoEncontrado Or boPerfilAdmin Then
                     sInsertVinc = sInsertVinc & "1,"
                 Else
                     sInsertVinc = sInsertVinc & "0,"

@@ -56,21 +56,21 @@ Partial Friend Class f77TipoAprovador
 
             .MontaSet()
 
-            Dim nCont As Short = 0
+            Dim nFilialAnterior As Short = 0
 
             Do While .Retorno = 0
 
                 ' Branch nodes are keyed "F" & number, and a new one is added only when the number
                 ' differs from the previous row. This assumes rows arrive grouped by branch. A
-                ' branch numbered 0 matches the initial nCont and gets no node of its own.
-                If .NroFilial <> nCont Then
+                ' branch numbered 0 matches the initial nFilialAnterior and gets no node of its own.
+                If .NroFilial <> nFilialAnterior Then
 
                     oNode1 = TWUnidade.Nodes.Add("Root", VBLibrary.MSComctlLib.TreeRelationshipConstants.tvwChild, "F" & .NroFilial, CStr(.NroFilial & " - " & CR_fGetNomeFilial(.NroFilial, sCodEmp)), 0, 0)
                     oNode1.Tag = "F" & .NroFilial
                     oNode1.Image = 17
                     oNode1.Expanded = True
 
-                    nCont = .NroFilial
+                    nFilialAnterior = .NroFilial
 
                 End If
 
@@ -613,12 +613,12 @@ Trata_Erro:
 
         ElseIf Microsoft.VisualBasic.Left(Node.Tag, 1) = "@" Then
 
-            Dim iPosTraco As Short
-            iPosTraco = InStr(2, Node.Tag, "#")
-            ' The tag has the form "@<lotação>#<filial>". For "@0101#3", iPosTraco is 6,
+            Dim iPosCerquilha As Short
+            iPosCerquilha = InStr(2, Node.Tag, "#")
+            ' The tag has the form "@<lotação>#<filial>". For "@0101#3", iPosCerquilha is 6,
             ' sCodLotacao becomes "0101" and iNroFilial becomes 3.
-            sCodLotacao = Mid(Node.Tag, 2, iPosTraco - 2)
-            iNroFilial = Mid(Node.Tag, iPosTraco + 1)
+            sCodLotacao = Mid(Node.Tag, 2, iPosCerquilha - 2)
+            iNroFilial = Mid(Node.Tag, iPosCerquilha + 1)
             sMostraTela()
 
         End If

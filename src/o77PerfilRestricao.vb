@@ -182,9 +182,8 @@ xERR:
 	Public Function BuscaChave() As Boolean
 		On Error GoTo xERR
 		Dim mSQL As String = ""
-		' This local recordset hides the field, so a result set already loaded by MontaSet is not
-		' disturbed.
-		Dim mDset As Recordset
+		' A local recordset, so a result set that MontaSet already loaded in mDset is not disturbed.
+		Dim rsChave As Recordset
 		
 		mBuscaChave = False
 		BuscaChave = False
@@ -208,14 +207,14 @@ xERR:
 		
 		With oSQL
 			If .CR_Traduz(mSQL, False) = True Then
-				mDset = mCnx.Execute(.CR_SQLGerado, , 0)
+				rsChave = mCnx.Execute(.CR_SQLGerado, , 0)
 			Else
 				Call oERR.CR_ExibeErros(1019, .CR_MsgErro & vbNewLine & .CR_SQLGerado, 16, "Método: BuscaChave")
 				GoTo saia
 			End If
 		End With
 		
-		If mDset.EOF = True Then
+		If rsChave.EOF = True Then
 			mChaveExiste = False
 			BuscaChave = False
 		Else
@@ -225,10 +224,10 @@ xERR:
 		
 		mBuscaChave = True
 saia: 
-		If Not mDset Is Nothing Then
-			If mDset.State = ObjectStateEnum.adStateOpen Then mDset.Close()
+		If Not rsChave Is Nothing Then
+			If rsChave.State = ObjectStateEnum.adStateOpen Then rsChave.Close()
 		End If
-		mDset = Nothing
+		rsChave = Nothing
 		
 		Exit Function
 xERR: 

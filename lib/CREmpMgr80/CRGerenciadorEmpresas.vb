@@ -56,13 +56,13 @@ Namespace CREmpMgr80
         ''' </summary>
         Public Function CR_GeraDescritor(pCodEmpresa As String) As Boolean
             Try
-                Dim lotacao As String = pCodEmpresa
+                Dim codEmpLotacao As String = pCodEmpresa
                 Dim p As ADODB.Recordset = SegBD.Consulta(CR_BDConexao, "SELECT parInsConteudoParam FROM PARAMETRO_INSTALACAO WHERE parInsNroSequencial = ?", CShort(1))
                 If p.EOF OrElse Trim(SegBD.Texto(p.Fields(0).Value)) <> "2" Then
-                    lotacao = SegBD.Texto(SegBD.Consulta(CR_BDConexao, "SELECT MIN(empCodEmpresa) FROM EMPRESA").Fields(0).Value)
+                    codEmpLotacao = SegBD.Texto(SegBD.Consulta(CR_BDConexao, "SELECT MIN(empCodEmpresa) FROM EMPRESA").Fields(0).Value)
                 End If
                 SegBD.Executa(CR_BDConexao, "DELETE FROM EMPRESA_DESCRITOR WHERE dcrCodEmpresa = ?", pCodEmpresa)
-                SegBD.Executa(CR_BDConexao, "INSERT INTO EMPRESA_DESCRITOR (dcrCodEmpresa, dcrCodEmpLotac) VALUES (?, ?)", pCodEmpresa, lotacao)
+                SegBD.Executa(CR_BDConexao, "INSERT INTO EMPRESA_DESCRITOR (dcrCodEmpresa, dcrCodEmpLotac) VALUES (?, ?)", pCodEmpresa, codEmpLotacao)
                 Return True
             Catch
                 Return False

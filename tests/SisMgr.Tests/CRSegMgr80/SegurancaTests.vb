@@ -40,9 +40,9 @@ Public Class SegurancaTests
     End Sub
 
     ''' <summary>Company code -> linked profile ("" = not linked), as f76PerfilEmpresa lists them.</summary>
-    Private Shared Function Empresas(p As Perfil, perfil As String) As Dictionary(Of String, String)
+    Private Shared Function Empresas(p As Perfil, codPerfil As String) As Dictionary(Of String, String)
         Dim d As New Dictionary(Of String, String)
-        p.BuscaVincEmpresa(perfil)
+        p.BuscaVincEmpresa(codPerfil)
         Do While p.Retorno = 0
             d(p.PerfilCodEmpresa) = p.Codigo
             p.LeProximoVinculo(0)
