@@ -137,7 +137,6 @@ Module G_Main
 			End If
 			
 			' Carrega senha secundaria
-			lCaminhoApp = ""
 			lCaminhoApp = HSIS.DiretorioRoot
 			' Adds the backslash only when missing, so "C:\Hum" and "C:\Hum\" both give
 			' "C:\Hum\Bin\SisMgr80.cnx".

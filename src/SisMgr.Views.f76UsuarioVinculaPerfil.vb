@@ -141,7 +141,6 @@ LABEL_ERR:
         Dim i As Int16, x As Int16
         Dim sStr As String
         Dim sCodPerfil As String
-        Dim sDenomPerfil As String
 
         On Error GoTo LABEL_ERR
         sStr = ""
@@ -169,7 +168,6 @@ LABEL_ERR:
                 ' are kept.
                 x = InStr(sStr, "-")
                 sCodPerfil = Trim(Strings.Left(sStr, x - 1))
-                sDenomPerfil = Trim(Mid(sStr, x + 1))
 
                 With oUsr
                     ' The link is removed before it is added, so ticking a profile that is already

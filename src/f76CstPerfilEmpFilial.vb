@@ -198,14 +198,14 @@ L1:
                     ' Audit entries are filed under company "000", and the actual company code
                     ' goes into the message text.
                     oAudit.CR_aCodEmpresa = "000"
-                    oAudit.CR_Registra("PerfilCst/Empresa/Filial/Exclui: " + CStr(G_sCodPerfil) + "-" + CStr(G_sCodEmp) + "-" + CStr(G_iCodFilial) + "-" + wNomFil)
+                    oAudit.CR_Registra("PerfilCst/Empresa/Filial/Exclui: " + G_sCodPerfil + "-" + G_sCodEmp + "-" + CStr(G_iCodFilial) + "-" + wNomFil)
                 Else
                     .CellPicture = picOK.Picture
                     oCstPrfFil.ProcessaVincFilial(G_sCodPerfil, G_sCodEmp, G_iCodFilial, 1)
 
                     oAudit.CR_aNroModulo = HSIS.NroModulo
                     oAudit.CR_aCodEmpresa = "000"
-                    oAudit.CR_Registra("PerfilCst/Empresa/Filial/Inclui: " + CStr(G_sCodPerfil) + "-" + CStr(G_sCodEmp) + "-" + CStr(G_iCodFilial) + "-" + wNomFil)
+                    oAudit.CR_Registra("PerfilCst/Empresa/Filial/Inclui: " + G_sCodPerfil + "-" + G_sCodEmp + "-" + CStr(G_iCodFilial) + "-" + wNomFil)
                 End If
                 ' Raised after every grant or revoke and never cleared in this form.
                 G_fPrivAlterado = True

@@ -141,14 +141,10 @@ Erro_sMontaTela:
   End Sub
 
   Private Sub Grid1_Click() Handles Grid1.Click
-    Dim sCodFolha As String = ""
-    Dim sNomeFolha As String = ""
     With Grid1
       .Col = 0
       If .Text = "" Then Exit Sub
-      sCodFolha = .Text
       .Col = 1
-      sNomeFolha = .Text
       .Col = 2
     End With
 

@@ -268,14 +268,14 @@ Private Sub Form_Load() Handles MyBase.Load
 						If .PerfilNroModulo <> 9 And .PerfilNroModulo <> 21 Then
 							
 							lfAdm = True
-							If CR77Lib.CR_vModulo(CShort(.PerfilNroModulo)).Opcional Then
+							If CR77Lib.CR_vModulo(.PerfilNroModulo).Opcional Then
 								If CR77Lib.CR_f76ExisteModulo(.PerfilNroModulo) = "" Then
 									lfAdm = False
 								End If
 							End If
 							If lfAdm Then
-								cbModulo.AddItem(CR77Lib.CR_vModulo(CShort(.PerfilNroModulo)).Nome, -1)
-								cbModulo.ItemData(cbModulo.NewIndex) = CShort(.PerfilNroModulo)
+								cbModulo.AddItem(CR77Lib.CR_vModulo(.PerfilNroModulo).Nome, -1)
+								cbModulo.ItemData(cbModulo.NewIndex) = .PerfilNroModulo
 							End If
 						End If
 					Else
@@ -283,14 +283,14 @@ Private Sub Form_Load() Handles MyBase.Load
 						If .PerfilNroModulo = 9 Or .PerfilNroModulo = 21 Then
 							
 							lfAdm = True
-							If CR77Lib.CR_vModulo(CShort(.PerfilNroModulo)).Opcional Then
+							If CR77Lib.CR_vModulo(.PerfilNroModulo).Opcional Then
 								If CR77Lib.CR_f76ExisteModulo(.PerfilNroModulo) = "" Then
 									lfAdm = False
 								End If
 							End If
 							If lfAdm Then
-								cbModulo.AddItem(CR77Lib.CR_vModulo(CShort(.PerfilNroModulo)).Nome, -1)
-								cbModulo.ItemData(cbModulo.NewIndex) = CShort(.PerfilNroModulo)
+								cbModulo.AddItem(CR77Lib.CR_vModulo(.PerfilNroModulo).Nome, -1)
+								cbModulo.ItemData(cbModulo.NewIndex) = .PerfilNroModulo
 							End If
 						End If
 					End If
@@ -299,14 +299,14 @@ Private Sub Form_Load() Handles MyBase.Load
 					If Not (.PerfilNroModulo = 9) And Not (.PerfilNroModulo = 21) Then
 						
 						lfAdm = True
-						If CR77Lib.CR_vModulo(CShort(.PerfilNroModulo)).Opcional Then
+						If CR77Lib.CR_vModulo(.PerfilNroModulo).Opcional Then
 							If CR77Lib.CR_f76ExisteModulo(.PerfilNroModulo) = "" Then
 								lfAdm = False
 							End If
 						End If
 						If lfAdm Then
-							cbModulo.AddItem(CR77Lib.CR_vModulo(CShort(.PerfilNroModulo)).Nome, -1)
-							cbModulo.ItemData(cbModulo.NewIndex) = CShort(.PerfilNroModulo)
+							cbModulo.AddItem(CR77Lib.CR_vModulo(.PerfilNroModulo).Nome, -1)
+							cbModulo.ItemData(cbModulo.NewIndex) = .PerfilNroModulo
 						End If
 					End If
 				End If

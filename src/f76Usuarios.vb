@@ -436,7 +436,7 @@ TrataErro:
         Call CRTBAR1.CR_SetBarra("1222201")
 		' For example, G_TamMinSenha 6 gives "(De 6 até 10 caracteres)". The upper bound matches
 		' txSenha.MaxLength.
-		lblSenha.Caption = "(De " & CStr(CInt(G_TamMinSenha)) & " até 10 caracteres)"
+		lblSenha.Caption = "(De " & CStr(G_TamMinSenha) & " até 10 caracteres)"
 		
 		'Definições para o mailletter
 		With oEmlCtrAvs
@@ -545,11 +545,11 @@ TrataErro:
                 ' The validity type is set before the force-change flag. A Click raised here runs
                 ' chkTipoValidade_Click, which clears chkTrocaProxAcesso, so the stored flag must
                 ' be assigned afterwards.
-                chkTipoValidade.Value = CInt(.SenhaTipoValidade)
-                txPrazoValidade.Text = CStr(CInt(.SenhaPrazoValidade))
-                txValidadeMinima.Text = CStr(CInt(.SenhaValidadeMinima))
-                chkTrocaProxAcesso.Value = CInt(.SenhaTrocaProxAcesso)
-                chkInativo.Value = CInt(.Situacao)
+                chkTipoValidade.Value = .SenhaTipoValidade
+                txPrazoValidade.Text = CStr(.SenhaPrazoValidade)
+                txValidadeMinima.Text = CStr(.SenhaValidadeMinima)
+                chkTrocaProxAcesso.Value = .SenhaTrocaProxAcesso
+                chkInativo.Value = .Situacao
                 If .TipoUsuario = 0 Then
                     opTpUsuario(0).Value = True
                 Else
@@ -560,7 +560,7 @@ TrataErro:
                 Else
                     txEmailUsuario.Text = ""
                 End If
-                If sAtuAutomaticas.Trim = "1" Then chkAdmAtu.Value = CInt(.AdmAtualizacoes)
+                If sAtuAutomaticas.Trim = "1" Then chkAdmAtu.Value = .AdmAtualizacoes
                 ' After an existing user is loaded, the account and user type are locked.
                 frTipoUsuario.Enabled = False
                 Call sCarregaPerfis()

@@ -87,9 +87,8 @@ Friend Class f77Conexao
         ' CShort would overflow if the collection held more than 32767 items.
         For vPInd = 1 To CShort(oRegs.Count)
 
-            Dim tempRefParam As Integer = vPInd
             pReg = New CRRegConexao()
-            pReg = oRegs.Item(tempRefParam)
+            pReg = oRegs.Item(vPInd)
 
             If pReg.DSNDefault = 0 Then
                 vPDefault = "  "
@@ -756,8 +755,7 @@ L1:
 
         For vPInd = 1 To CShort(oRegs.Count)
 
-            Dim tempRefParam As Integer = vPInd
-            pReg = oRegs.Item(tempRefParam)
+            pReg = oRegs.Item(vPInd)
 
             If pReg.FonteDados = pTitulo Then
                 vPRegPtr = vPInd
@@ -781,8 +779,7 @@ L1:
 
         For vPInd = 1 To CShort(oRegs.Count)
 
-            Dim tempRefParam As Integer = vPInd
-            pReg = oRegs.Item(tempRefParam)
+            pReg = oRegs.Item(vPInd)
 
             If pReg.DSNDefault = 1 Then
                 vPCont = vPCont + 1

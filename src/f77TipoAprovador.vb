@@ -65,7 +65,7 @@ Partial Friend Class f77TipoAprovador
                 ' branch numbered 0 matches the initial nFilialAnterior and gets no node of its own.
                 If .NroFilial <> nFilialAnterior Then
 
-                    oNode1 = TWUnidade.Nodes.Add("Root", VBLibrary.MSComctlLib.TreeRelationshipConstants.tvwChild, "F" & .NroFilial, CStr(.NroFilial & " - " & CR_fGetNomeFilial(.NroFilial, sCodEmp)), 0, 0)
+                    oNode1 = TWUnidade.Nodes.Add("Root", VBLibrary.MSComctlLib.TreeRelationshipConstants.tvwChild, "F" & .NroFilial, .NroFilial & " - " & CR_fGetNomeFilial(.NroFilial, sCodEmp), 0, 0)
                     oNode1.Tag = "F" & .NroFilial
                     oNode1.Image = 17
                     oNode1.Expanded = True
@@ -80,7 +80,7 @@ Partial Friend Class f77TipoAprovador
                 If .CodLotacao <> "" And sLotacao <> "F" & .NroFilial & "@" & .CodLotacao Then
                     sSuperLotacao = "F" & .NroFilial
                     sLotacao = sSuperLotacao & "@" & .CodLotacao
-                    oNode1 = TWUnidade.Nodes.Add(sSuperLotacao, VBLibrary.MSComctlLib.TreeRelationshipConstants.tvwChild, sLotacao, CStr(.CodLotacao & " - " & Trim(.LDenominacao)), 0, 0)
+                    oNode1 = TWUnidade.Nodes.Add(sSuperLotacao, VBLibrary.MSComctlLib.TreeRelationshipConstants.tvwChild, sLotacao, .CodLotacao & " - " & Trim(.LDenominacao), 0, 0)
                     oNode1.Tag = "@" & .CodLotacao & "#" & CStr(.NroFilial)
                     oNode1.Image = 7
                     oNode1.Expanded = True

@@ -81,7 +81,7 @@ Friend Class o76ParametroInicializacao
 		sSQL = "INSERT INTO PARAMETRO_INSTALACAO"
 		sSQL = sSQL & "(parInsNroSequencial,parInsNomeParametro,parInsConteudoParam)"
 		sSQL = sSQL & "VALUES("
-		sSQL = sSQL & CStr(CInt(mvarParNroSeq)) & ","
+		sSQL = sSQL & CStr(mvarParNroSeq) & ","
 		sSQL = sSQL & "'" & Replace(mvarNomeParam, "'", "''") & "',"
 		sSQL = sSQL & "'" & Replace(mvarParConteudo, "'", "''") & "')"
 		

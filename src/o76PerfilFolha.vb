@@ -310,10 +310,8 @@ L_oErro:
 		End With
 		If voDSET.EOF Then
 			mChaveExiste = False
-			BuscaChave = False
 		Else
 			mChaveExiste = True
-			BuscaChave = True
 		End If
 		
 		mBuscaChave = True
