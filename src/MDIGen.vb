@@ -175,7 +175,7 @@ Partial Friend Class MDIGen
         '** Cancela MousePointerConstants Inserido por Motivo de Erro de cursor ao minimizar ...,
         'visto segunda vez como está não é possível identificar a causa,
         'Então como gambiarra está aqui ...
-        MousePointer = 0
+        MousePointer = VBRUN.MousePointerConstants.vbDefault
 
     End Sub
 
@@ -601,7 +601,7 @@ Falha:
             Call .CR_Exibe()
             Call G_s76CarregaOpcoes()
 
-            If (FMDI.ActiveForm Is My.Forms.m_f76Usuarios) Then f76Usuarios.CRTBAR1.CR_ClicaBotao(CType(7, CRToolBar80.crEnumTBBotoes))
+            If (FMDI.ActiveForm Is My.Forms.m_f76Usuarios) Then f76Usuarios.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBCancela)
         End With
 
     End Sub

@@ -201,7 +201,7 @@ L1:
                     oAudit.CR_Registra("PerfilCst/Empresa/Filial/Exclui: " + G_sCodPerfil + "-" + G_sCodEmp + "-" + CStr(G_iCodFilial) + "-" + wNomFil)
                 Else
                     .CellPicture = picOK.Picture
-                    oCstPrfFil.ProcessaVincFilial(G_sCodPerfil, G_sCodEmp, G_iCodFilial, 1)
+                    oCstPrfFil.ProcessaVincFilial(G_sCodPerfil, G_sCodEmp, G_iCodFilial, LOTACAO)
 
                     oAudit.CR_aNroModulo = HSIS.NroModulo
                     oAudit.CR_aCodEmpresa = "000"

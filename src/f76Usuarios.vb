@@ -146,11 +146,11 @@ Partial Friend Class f76Usuarios
 		' by the user-type option.
 		If G_UsuarioControle = 1 Then
 			If opTpUsuario(0).Value = True Then
-				If Not CR_f76ChecaUsrPriv(P_Priv.UsuariosSist, CType(2, CRSegMgr80.crEnumPrivilegios), 0) Then
+				If Not CR_f76ChecaUsrPriv(P_Priv.UsuariosSist, CRSegMgr80.crEnumPrivilegios.crPrivInclusao, 0) Then
 					Exit Sub
 				End If
 			Else
-				If Not CR_f76ChecaUsrPriv(P_Priv.UsuariosCtrl, CType(2, CRSegMgr80.crEnumPrivilegios), 0) Then
+				If Not CR_f76ChecaUsrPriv(P_Priv.UsuariosCtrl, CRSegMgr80.crEnumPrivilegios.crPrivInclusao, 0) Then
 					Exit Sub
 				End If
 			End If
@@ -174,11 +174,11 @@ Partial Friend Class f76Usuarios
         Dim sSql As String = ""
         If G_UsuarioControle = 1 Then
             If opTpUsuario(0).Value = True Then
-                If Not CR_f76ChecaUsrPriv(P_Priv.UsuariosSist, CType(2, CRSegMgr80.crEnumPrivilegios), 0) Then
+                If Not CR_f76ChecaUsrPriv(P_Priv.UsuariosSist, CRSegMgr80.crEnumPrivilegios.crPrivInclusao, 0) Then
                     Exit Sub
                 End If
             Else
-                If Not CR_f76ChecaUsrPriv(P_Priv.UsuariosCtrl, CType(2, CRSegMgr80.crEnumPrivilegios), 0) Then
+                If Not CR_f76ChecaUsrPriv(P_Priv.UsuariosCtrl, CRSegMgr80.crEnumPrivilegios.crPrivInclusao, 0) Then
                     Exit Sub
                 End If
             End If
@@ -203,7 +203,7 @@ Partial Friend Class f76Usuarios
             ' The hourglass is reset in PL1_Change or PL1_TrapError.
             MousePointer = VBLibrary.VBRUN.MousePointerConstants.vbHourglass
             With PL1
-                .Tipo = CType(0, CRPLst80.crEnumTipoPickList)
+                .Tipo = CRPLst80.crEnumTipoPickList.crPLTabela
                 .TituloCol1 = "Código"
                 .TituloCol2 = "Denominação"
                 .Campo1 = "Codigo"
@@ -514,10 +514,10 @@ TrataErro:
     Private Sub Form_QueryUnload(ByRef Cancel As Short, ByRef UnloadMode As Short) Handles MyBase.QueryUnload
         ' When toolbar button 6 is active and the prompt returns 6, the close is cancelled and
         ' button 6 is clicked instead.
-        If CRTBAR1.CR_BotaoAtivo(CType(6, CRToolBar80.crEnumTBBotoes)) Then
+        If CRTBAR1.CR_BotaoAtivo(CRToolBar80.crEnumTBBotoes.crTBSalva) Then
             If oErr.CR_Msg(1, 36, "Saída") = 6 Then
                 Cancel = True
-                Call CRTBAR1.CR_ClicaBotao(CType(6, CRToolBar80.crEnumTBBotoes))
+                Call CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBSalva)
             End If
         End If
     End Sub
@@ -635,7 +635,7 @@ TrataErro:
         End If
         lfSenhaNova = False
 
-        Call CRTBAR1.CR_ClicaBotao(CType(4, CRToolBar80.crEnumTBBotoes))
+        Call CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crAlterar)
     End Sub
 	
 	Private Sub List2_Click() Handles List2.Click

@@ -185,7 +185,7 @@ linkerr:
 
         On Error GoTo linkerr
 
-        Me.MousePointer = 11
+        Me.MousePointer = VBRUN.MousePointerConstants.vbHourglass
 
         'Baseado em qual informação irá gerar a lista no grid, existe 2 opções
         Select Case pTipo

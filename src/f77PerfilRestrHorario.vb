@@ -109,7 +109,7 @@ L5:
 		MousePointer = VBRUN.MousePointerConstants.vbDefault
 		Exit Sub
 L6:
-		Call oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Operação", 0)
+		Call oErr.CR_ExibeErros(Err.Number, Err.Description, vbCritical, "Operação", 0)
 		Resume L5
 	End Sub
 
@@ -190,7 +190,7 @@ L1:
 		CRTBAR1.CR_SetBarra("10222")
 		Exit Sub
 L2:
-		Call oErr.CR_ExibeErros(Err.Number, Err.Description, 16, "Monta Lista", 0)
+		Call oErr.CR_ExibeErros(Err.Number, Err.Description, vbCritical, "Monta Lista", 0)
 		Resume L1
 	End Sub
 

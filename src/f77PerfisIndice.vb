@@ -50,7 +50,7 @@ Partial Friend Class f77PerfisIndice
                 End With
 
                 Me.CRTBAR1.CR_SetBarra("000220")
-                Me.CRTBAR1.CR_ClicaBotao(CType(7, CRToolBar80.crEnumTBBotoes))
+                Me.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBCancela)
 
             Case "CANCELA"
 
@@ -112,7 +112,7 @@ Err_Load:
 
         ' Change switches the bar to another pattern; an active button 6 is what marks pending
         ' edits here.
-        If Me.CRTBAR1.CR_BotaoAtivo(CType(6, CRToolBar80.crEnumTBBotoes)) = True Then
+        If Me.CRTBAR1.CR_BotaoAtivo(CRToolBar80.crEnumTBBotoes.crTBSalva) = True Then
 
             ' A reply of 6 cancels the unload and clicks button 6; any other reply lets the form
             ' close without saving.
@@ -120,7 +120,7 @@ Err_Load:
 
                 Cancel = -1
 
-                Me.CRTBAR1.CR_ClicaBotao(CType(6, CRToolBar80.crEnumTBBotoes))
+                Me.CRTBAR1.CR_ClicaBotao(CRToolBar80.crEnumTBBotoes.crTBSalva)
 
             End If
 

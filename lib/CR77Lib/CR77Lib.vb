@@ -63,7 +63,7 @@ Public Module CR77Lib
         Dim ok As Boolean
         If pTipo = CRSegMgr80.crEnumPrivilegios.CRPrivSupervisor Then
             ok = (priv = "1111")
-        ElseIf pTipo >= 1 AndAlso pTipo <= 4 Then
+        ElseIf pTipo >= CRSegMgr80.crEnumPrivilegios.CRLSEGPrivConsulta AndAlso pTipo <= CRSegMgr80.crEnumPrivilegios.crPrivExecucao Then
             ok = (Mid(priv, pTipo, 1) = "1")
         End If
         If Not ok AndAlso pModo = 0 Then

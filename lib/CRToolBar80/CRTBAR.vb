@@ -88,7 +88,7 @@ Namespace CRToolBar80
         End Sub
 
         Public Function CR_BotaoAtivo(ByVal botao As crEnumTBBotoes) As Boolean
-            Return mEstado(botao - 3) = 1
+            Return mEstado(botao - 3) = crEnumTBBotaoStatus.crTBEnabled
         End Function
 
         ''' <summary>Raises Clicado for the button whatever its state.</summary>
@@ -104,15 +104,15 @@ Namespace CRToolBar80
 
         Private Sub Atualiza()
             For i As Integer = 0 To 6
-                mBotoes(i).Visible = mEstado(i) <> 0
-                mBotoes(i).Enabled = mEstado(i) = 1
+                mBotoes(i).Visible = mEstado(i) <> crEnumTBBotaoStatus.CR_TB_INATIVO
+                mBotoes(i).Enabled = mEstado(i) = crEnumTBBotaoStatus.crTBEnabled
             Next
         End Sub
 
         ' Mono's ToolStrip also clicks hidden and disabled items, so the state decides.
         Private Sub Botao_Click(sender As Object, e As EventArgs)
             Dim i As Integer = Array.IndexOf(mBotoes, sender)
-            If i = 7 OrElse mEstado(i) = 1 Then RaiseEvent Clicado(New VB6Button(Chaves(i)))
+            If i = 7 OrElse mEstado(i) = crEnumTBBotaoStatus.crTBEnabled Then RaiseEvent Clicado(New VB6Button(Chaves(i)))
         End Sub
 
         Private Shared Function Icone(chave As String) As Bitmap

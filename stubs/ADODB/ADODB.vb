@@ -90,7 +90,7 @@ Namespace ADODB
             End If
         End Sub
 
-        Public Function Execute(commandText As String, Optional ByRef recordsAffected As Object = Nothing, Optional options As Integer = -1) As Recordset
+        Public Function Execute(commandText As String, Optional ByRef recordsAffected As Object = Nothing, Optional options As Integer = CommandTypeEnum.adCmdUnspecified) As Recordset
             Return Run(commandText, New List(Of Parameter), recordsAffected)
         End Function
 

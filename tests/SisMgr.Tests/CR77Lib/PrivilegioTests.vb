@@ -13,7 +13,7 @@ Public Class PrivilegioTests
         Assert.True(CR77Lib.CR_f76ChecaUsrPriv("1", crEnumPrivilegios.CRLSEGPrivConsulta, 1))
         Assert.False(CR77Lib.CR_f76ChecaUsrPriv("0111", crEnumPrivilegios.CRLSEGPrivConsulta, 1))
         Assert.True(CR77Lib.CR_f76ChecaUsrPriv("01", crEnumPrivilegios.crePrvInclusao, 1))
-        Assert.False(CR77Lib.CR_f76ChecaUsrPriv("1011", CType(2, crEnumPrivilegios), 1))
+        Assert.False(CR77Lib.CR_f76ChecaUsrPriv("1011", crEnumPrivilegios.crPrivInclusao, 1))
         Assert.True(CR77Lib.CR_f76ChecaUsrPriv("001", crEnumPrivilegios.crPrivExclusao, 1))
         Assert.False(CR77Lib.CR_f76ChecaUsrPriv("1101", crEnumPrivilegios.crPrivExclusao, 1))
         Assert.True(CR77Lib.CR_f76ChecaUsrPriv("0001", crEnumPrivilegios.crPrivExecucao, 1))

@@ -21,8 +21,8 @@ Public Class CRTBARTests
             Assert.Equal("21120001", Estados(tb))
             Assert.True(tb.CR_BotaoAtivo(crEnumTBBotoes.crTBBotaoEdita))
             Assert.False(tb.CR_BotaoAtivo(crEnumTBBotoes.crIncluir))
-            Assert.False(tb.CR_BotaoAtivo(6))
-            Assert.False(tb.CR_BotaoAtivo(7))
+            Assert.False(tb.CR_BotaoAtivo(crEnumTBBotoes.crTBSalva))
+            Assert.False(tb.CR_BotaoAtivo(crEnumTBBotoes.crTBCancela))
         End Using
     End Sub
 
@@ -33,7 +33,7 @@ Public Class CRTBARTests
             AddHandler tb.Clicado, Sub(b) chaves.Add(b.Key)
             tb.CR_SetBarra("00022")
             DirectCast(DirectCast(tb.Controls(0), ToolStrip).Items(4), ToolStripButton).PerformClick()
-            tb.CR_ClicaBotao(7)
+            tb.CR_ClicaBotao(crEnumTBBotoes.crTBCancela)
             tb.CR_ClicaBotao(crEnumTBBotoes.crTBSalva)
             Assert.Equal({"CANCELA", "SALVA"}, chaves)
         End Using
