@@ -24,8 +24,8 @@ Partial Friend Class MDIGen
 #Region " Properties "
 
     ''' <summary>
-    ''' Read right after the access-check dialog closes. It is never reset before the dialog, so a
-    ''' value from the previous check stays unless the dialog writes one.
+    ''' Read right after the access-check dialog closes. The dialog sets it False when it loads and
+    ''' True only when the password matches.
     ''' </summary>
     Public Property AcessoLiberado() As Boolean
         Get

@@ -36,8 +36,8 @@ Partial Friend Class f76Aditoria
     End Sub
 	
 	''' <summary>
-	''' Called whenever a filter changes, so the grid never shows results that no longer match the
-	''' criteria on screen.
+	''' Called when the user or a date changes, so the grid never shows results that no longer
+	''' match them.
 	''' </summary>
 	Private Sub sLimpaTela()
 
@@ -264,7 +264,7 @@ L1:
                 oRst.MoveNext()
             Loop
         End With
-        ' sLimpaTela disables it on every change of criteria.
+        ' sLimpaTela disables it when the user or a date changes.
         chkImprimeEmpresas.Enabled = True
 
 L0:

@@ -151,9 +151,9 @@ Partial Friend Class f76Perfis
                     cmdCopiaPerfilBasico.Enabled = True
                     cmdRestrHorario.Enabled = True
 
-                    ' For non-control users, the companies, person-type and payroll buttons are
-                    ' enabled only when opTpPerfil(0) is selected. Otherwise the supervisor flag
-                    ' is cleared.
+                    ' In control mode, the companies, person-type and payroll buttons are enabled
+                    ' only when opTpPerfil(0) is selected. Otherwise the supervisor flag is cleared
+                    ' and locked.
                     If opTpPerfil(0).Value = True Then
                         chkSupervisor.Enabled = True
                         cmdEmpresas.Enabled = True

@@ -169,10 +169,9 @@ Partial Friend Class f76RegCustomizacao
                 '---------------------------------------------------------------------------
                 MousePointer = VBRUN.MousePointerConstants.vbHourglass
                 lsHighPrivilege = ""
-                ' The privilege string follows chkPriv index order, which is chkPriv_000,
-                ' chkPriv_003, chkPriv_002, chkPriv_001. Its second character therefore comes from
-                ' chkPriv_003, not chkPriv_001. For example, checking only the first and third
-                ' boxes gives "1010". sSetPrivilegios reads the characters back in the same order.
+                ' The privilege string follows chkPriv index order, the _NNN suffix of each box.
+                ' For example, checking only the first and third boxes gives "1010".
+                ' sSetPrivilegios reads the characters back in the same order.
                 For lnJ = 0 To 3
                     lsHighPrivilege = lsHighPrivilege & chkPriv(lnJ).Value
                 Next

@@ -572,8 +572,8 @@ Prox_Lin:      Next vPPos
 	
 	Private Sub cbDSN_GotFocus() Handles cbDSN.GotFocus
 		
-		' A reload happens only after the ODBC administrator has been launched, so each focus does
-		' not re-read the registry.
+		' A reload happens only when editing starts (sHabilitaEdicao) or after the ODBC administrator
+		' has been launched, so each focus does not re-read the registry.
 		If lfDSNAlterado = True Then
 			sLoadDSNs()
 		End If

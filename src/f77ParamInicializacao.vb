@@ -77,7 +77,7 @@ Friend Class f77ParamInicializacao
                         End If
 
                     ' Here 1 means Empresa and 2 means Global, which is the reverse of parameters
-                    ' 1 to 13.
+                    ' 1 to 10, 12 and 13.
                     Case 15
 
                         If G_GEN.TbContParam(A) = "Empresa" Then

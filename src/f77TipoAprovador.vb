@@ -173,8 +173,7 @@ Trata_Erro:
         txCodAprovador3.Text = ""
         txfilial.Text = ""
         cbFilial.Enabled = False
-        ' Indexes follow the array built in InitializeComponents: 0 is cmdPLst_000, 1 is
-        ' cmdPLst_003, 2 is cmdPLst_002 and 3 is cmdPLst_001.
+        ' cmdPLst(i) is cmdPLst_00i: 0 picks the lotação, 1 to 3 the approvers.
         cmdPLst(0).Enabled = False
         cmdPLst(1).Enabled = False
         cmdPLst(2).Enabled = False

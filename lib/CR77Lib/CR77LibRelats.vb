@@ -2,8 +2,8 @@
 Public Module CR77LibRelats
 
     ''' <summary>
-    ''' Sizes the report preview window to the main window's screen area and gives it the title.
-    ''' The report manager is reached late-bound (WindowTitle, WindowLeft/Top/Width/Height).
+    ''' Sizes the report preview window to the main window's screen area, gives it the title and
+    ''' sets the report's working folder to HSIS.DiretorioTemp.
     ''' </summary>
     Public Sub CR_s77SetRPreviewDim(pRelatorio As CRRelMgr80.CRGerenciadorRelatorios, pTitulo As String)
         Try

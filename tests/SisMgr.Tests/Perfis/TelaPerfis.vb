@@ -137,7 +137,7 @@ End Module
 
 ''' <summary>
 ''' Rows of the profile tests: profiles "PF…", companies P81 (branches 1 and 2, 3 disabled, lotações
-''' through descriptor P80) and P82, person types and payroll types "PF…", module 3's resources and
+''' through descriptor P80) and P82, person types "PF…", payroll types "88…", module 3's resources and
 ''' a customisation; the options, customer code and folders they change are put back.
 ''' </summary>
 Public MustInherit Class BasePerfis
