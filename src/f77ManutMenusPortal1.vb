@@ -546,7 +546,7 @@ linkerr:
                 ' Verifica se os filhos, caso pai ou processa os pais caso filho já que exite independecia entre os códigos
                 If Index = 0 Then
 
-                    '0 somente em pais tipicos. o pai do filho é [1]00
+                    '0 somente em pais típicos: múltiplos de 10 abaixo de 1000, de 1000 daí em diante
                     If menuSelecionadoCod.Length > 2 And menuSelecionadoCod.EndsWith("0") And (CInt(menuSelecionadoCod) < 1000 OrElse CInt(menuSelecionadoCod) Mod 1000 = 0) Then
                         fPropagaAosFilhos = True
                         Continue For
