@@ -637,7 +637,7 @@ Falha:
 
         GetLastInputInfo(uInfo)
 
-        Dim X As Short 'Segundos
+        Dim X As Integer 'Segundos
         ' Whole seconds since the last keyboard or mouse input in the session. Both tick values
         ' are in milliseconds, so 125000 ms of idle time gives 125.
         X = FormatNumber((GetTickCount() - uInfo.dwTime) / 1000, 0)
@@ -836,6 +836,8 @@ Falha:
                     TryCast(mnuArqLogin, ToolStripMenuItem).Enabled = False
                     Toolbar.Buttons.Item("LOGIN").Enabled() = False
                     Toolbar.Buttons.Item("SAI").Enabled() = True
+                    TryCast(mnuArqSair, ToolStripMenuItem).Enabled = True
+                    TryCast(mnuAltSenha, ToolStripMenuItem).Enabled = True
 
                     For Each Forms_Renamed As VB6Form In Forms6
 

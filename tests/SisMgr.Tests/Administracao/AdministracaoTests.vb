@@ -101,7 +101,7 @@ Partial Public Class AdministracaoTests
 
     ''' <summary>
     ''' In a restricted hour the timer locks every menu and asks for the password again; the
-    ''' user's login unlocks.
+    ''' user's login unlocks, Exit and Altera a Senha included.
     ''' </summary>
     <Fact>
     Public Sub Bloqueio_HorarioRestritoBloqueiaEOLoginDesbloqueia()
@@ -121,7 +121,7 @@ Partial Public Class AdministracaoTests
             Threading.Thread.Sleep(100)
         Loop
         Assert.Equal({False, False, False}, bloqueado)
-        Ui.Run(Sub() Assert.True(Tela.mnuConfig.Enabled))
+        Ui.Run(Sub() Assert.Equal({True, True, True}, {Tela.mnuConfig.Enabled, Tela.mnuArqSair.Enabled, Tela.mnuAltSenha.Enabled}))
         Assert.Equal({"Login " & CR77Lib.CR_vModulo(9).Nome, "Módulo bloqueado por entrada em horário restrito", "Módulo desbloqueado"}, Ui.Run(Function() Auditoria("TA1")))
     End Sub
 
